@@ -533,7 +533,7 @@ Module Adressverwaltung
         If FrmDeck.OpenFileDialog1.ShowDialog = DialogResult.OK Then
             ' Everything after the last backslash is the file name, e.g. "D:\Bilder\logo.png"
             ' gives "logo.png".
-            aktposition = FrmDeck.OpenFileDialog1.FileName.LastIndexOf("\")
+            aktposition = FrmDeck.OpenFileDialog1.FileName.LastIndexOfAny("\/".ToCharArray)
             dateiname = FrmDeck.OpenFileDialog1.FileName.Substring(aktposition + 1, FrmDeck.OpenFileDialog1.FileName.Length - aktposition - 1)
             ' Anwendungspfad must end with a separator. An existing file of the same name is never
             ' overwritten; the user is told and the list stays unchanged.

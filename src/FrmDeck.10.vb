@@ -122,7 +122,7 @@ Partial Public Class FrmDeck
             line = s
             ' Keeps only the file name after the last backslash; it must equal the logo cell value
             ' exactly for the selection in the cell click handler.
-            shortline = line.Substring(line.LastIndexOf("\") + 1, line.Length - line.LastIndexOf("\") - 1)
+            shortline = line.Substring(line.LastIndexOfAny("\/".ToCharArray) + 1, line.Length - line.LastIndexOfAny("\/".ToCharArray) - 1)
             ' Skips the Windows thumbnail cache file that Explorer may create in picture folders.
             If shortline.Contains("Thumbs") = False Then
                 LogoListBox.Items.Add(shortline)
@@ -400,7 +400,7 @@ Partial Public Class FrmDeck
     End Sub
     Private Sub LogoListBox_SelectedIndexChanged(sender As Object, e As EventArgs) Handles LogoListBox.SelectedIndexChanged
         If LogoListBox.SelectedIndex >= 0 Then
-            PBAbsLogo.Image = AutoSizeImage(Image.FromFile(Anwendungspfad & "logos\" & LogoListBox.SelectedItem.ToString), 180, 110, False)
+            PBAbsLogo.Image = AutoSizeImage(Image.FromFile((Anwendungspfad & "Logos\" & LogoListBox.SelectedItem.ToString).Replace("\", "/")), 180, 110, False)
             ' The picture box takes the size of the scaled image so it is not stretched.
             PBAbsLogo.Height = (PBAbsLogo.Image).Height
             PBAbsLogo.Width = (PBAbsLogo.Image).Width

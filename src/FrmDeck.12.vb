@@ -20,7 +20,7 @@ Partial Public Class FrmDeck
 
 
 #Region "Hintergrund"
-    Private Sub CHKHintergrund_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CHKHintergrund_CheckedChanged(sender As Object, e As EventArgs) Handles CHKHintergrund.CheckedChanged
         If CHKHintergrund.Checked = True Then
             CMDBackFarbe.Enabled = True
             ' A background colour excludes an image, so the list is set to "ohne Bild" and locked.

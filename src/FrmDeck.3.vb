@@ -10,7 +10,7 @@ Partial Public Class FrmDeck
     ''' connection that Nutzerspeichern opens is closed again before the database is compacted,
     ''' since JRO needs the file unopened.
     ''' </summary>
-    Private Sub FrmDeck_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub FrmDeck_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         If System.IO.File.Exists(Anwendungspfad & "Temp\Etikstart.exe") Then
             System.IO.File.Copy(Anwendungspfad & "Temp\Etikstart.exe", Anwendungspfad & "Etikstart.exe", True)
             System.Threading.Thread.Sleep(1000)
@@ -39,11 +39,11 @@ Partial Public Class FrmDeck
 
     End Sub
 
-    Private Sub FrmDeck_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FrmDeck_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Anwendungspfad = "C:\zendedor - Etiketten\"
         Zoom = 1
         Start = True
-        ExePfad = Application.ExecutablePath
+        ExePfad = Application.ExecutablePath.Replace("/", "\")
         ' Run from a path containing \Debug\, the executable folder is used instead of the fixed
         ' install folder; IndexOf must be greater than 0, so a match at index 0 does not count.
         If ExePfad.IndexOf("\Debug\") > 0 Then
@@ -165,7 +165,7 @@ Partial Public Class FrmDeck
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub FrmDeck_Resize(sender As Object, e As System.EventArgs)
+    Private Sub FrmDeck_Resize(sender As Object, e As System.EventArgs) Handles MyBase.Resize
         TabControl1.Width = Me.Width - 50
         TabControl1.Height = Me.Height - 100
         Me.Panel1.AutoScroll = True

@@ -134,7 +134,7 @@ Partial Public Class FrmDeck
         If aktbackbild <> "0" And aktbackbild.Length > 0 Then
             If File.Exists(Anwendungspfad & "Daten\hintergr\" & aktbackbild) Then
                 ' Image.FromFile keeps the file locked while the image is in use.
-                pbBack.Image = Image.FromFile(Anwendungspfad & "Daten\hintergr\" & aktbackbild)
+                pbBack.Image = Image.FromFile((Anwendungspfad & "Daten\hintergr\" & aktbackbild).Replace("\", "/"))
                 pbBack.SizeMode = PictureBoxSizeMode.StretchImage
                 Try
                     'Setze lstbilder und hbild auf das aktbackbild

@@ -259,7 +259,7 @@ Partial Public Class FrmDeck
                         'mit dem Originalbild arbeiten !!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!
 
                         If File.Exists(Anwendungspfad & "pics\" & reader("grafik").ToString) = True Then
-                            .Image = Image.FromFile(Anwendungspfad & "pics\" & reader("grafik").ToString)
+                            .Image = Image.FromFile((Anwendungspfad & "pics\" & reader("grafik").ToString).Replace("\", "/"))
                         Else
                             MessageBox.Show("Das Bild '" & reader("grafik").ToString & "' ist im Ordner 'pics' nicht vorhanden!", "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         End If
@@ -269,7 +269,7 @@ Partial Public Class FrmDeck
                             If File.Exists(Anwendungspfad & "pics\" & reader("grafik").ToString) = True Then
                                 ' Hidden pictures are loaded a second time and shown in greyscale,
                                 ' replacing the image set above.
-                                .Image = GrayScale(Image.FromFile(Anwendungspfad & "pics\" & reader("grafik").ToString))
+                                .Image = GrayScale(Image.FromFile((Anwendungspfad & "pics\" & reader("grafik").ToString).Replace("\", "/")))
                             End If
                             .BackColor = SystemColors.Menu
                             .BorderStyle = BorderStyle.None

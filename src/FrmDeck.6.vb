@@ -518,7 +518,7 @@ Partial Public Class FrmDeck
 
             Dim bildfile As PictureBox = New PictureBox With {
                     .SizeMode = PictureBoxSizeMode.Normal,
-                    .Image = Image.FromFile(Anwendungspfad & "pics\" & AktGrafik)
+                    .Image = Image.FromFile((Anwendungspfad & "pics\" & AktGrafik).Replace("\", "/"))
                 }
             ' Here the ratio is height over width, unlike the width over height stored when the
             ' toolbox opens. A 400 x 300 pixel image gives 0.75, so the 50 mm wide picture gets a
@@ -565,7 +565,7 @@ Partial Public Class FrmDeck
                 .Location = New Point(pbBack.Left, pbBack.Top)
                 .Visible = True
                 .SizeMode = PictureBoxSizeMode.StretchImage
-                .Image = AutoSizeImage(Image.FromFile(Anwendungspfad & "pics\" & AktGrafik), PBox.Width, PBox.Height, False)
+                .Image = AutoSizeImage(Image.FromFile((Anwendungspfad & "pics\" & AktGrafik).Replace("\", "/")), PBox.Width, PBox.Height, False)
                 .BringToFront()
                 .BorderStyle = BorderStyle.FixedSingle
                 .AutoSize = False

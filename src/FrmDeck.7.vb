@@ -60,7 +60,7 @@ Partial Public Class FrmDeck
             .SizeMode = PictureBoxSizeMode.Normal
             ' The size in mm becomes pixels at the current zoom. For example, 20 mm / 0.264583 *
             ' 1.5 = 113 px.
-            .Image = AutoSizeImage(Image.FromFile(Anwendungspfad & "logos\" & AktGrafik), CInt(Convert.ToDouble(UPDLogoB.Value) / 0.264583333333334 * Zoom), CInt(Convert.ToDouble(UPDLogoH.Value) / 0.264583333333334 * Zoom), False)
+            .Image = AutoSizeImage(Image.FromFile((Anwendungspfad & "Logos\" & AktGrafik).Replace("\", "/")), CInt(Convert.ToDouble(UPDLogoB.Value) / 0.264583333333334 * Zoom), CInt(Convert.ToDouble(UPDLogoH.Value) / 0.264583333333334 * Zoom), False)
             .Width = Convert.ToDouble(UPDLogoB.Value) / 0.264583333333334 * Zoom
             .Height = Convert.ToDouble(UPDLogoH.Value) / 0.264583333333334 * Zoom
             .BringToFront()

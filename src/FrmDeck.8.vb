@@ -65,7 +65,7 @@ Partial Public Class FrmDeck
 
     End Sub
 
-    Private Sub CBEtiketten_MouseMove(sender As Object, e As MouseEventArgs)
+    Private Sub CBEtiketten_MouseMove(sender As Object, e As MouseEventArgs) Handles CBEtiketten.MouseMove
         ' The tooltip shows the full combo text, which may be cut off in the box.
         CBEtiketten.ToolTipText = CBEtiketten.Text
     End Sub
@@ -426,7 +426,7 @@ Partial Public Class FrmDeck
             If AktArt = "bild" Then
                 ' The picture is reloaded from the pics folder because hiding replaced it with a
                 ' greyscale copy. Image.FromFile keeps the file open until the image is disposed.
-                Dim pbImage As Image = System.Drawing.Image.FromFile(Anwendungspfad & "pics\" & AktGrafik)
+                Dim pbImage As Image = System.Drawing.Image.FromFile((Anwendungspfad & "pics\" & AktGrafik).Replace("\", "/"))
                 PBox = pbBack.Controls(AktContrName)
                 PBox.Image = pbImage
                 PBox.Refresh()
@@ -475,14 +475,14 @@ Partial Public Class FrmDeck
 
             PBox = pbBack.Controls(AktContrName)
             With PBox
-                .Image = AutoSizeImage(Image.FromFile(Anwendungspfad & "pics\" & AktGrafik), PBox.Width, PBox.Height, False)
+                .Image = AutoSizeImage(Image.FromFile((Anwendungspfad & "pics\" & AktGrafik).Replace("\", "/")), PBox.Width, PBox.Height, False)
                 .SizeMode = PictureBoxSizeMode.Zoom
                 .BringToFront()
                 .BorderStyle = BorderStyle.FixedSingle
                 .AutoSize = False
                 .Tag = AktIndex & "*" & "Bild" & "*" & "bild" & "*0***" & AktGrafik
             End With
-            PBImage.Image = Image.FromFile(Anwendungspfad & "pics\" & AktGrafik)
+            PBImage.Image = Image.FromFile((Anwendungspfad & "pics\" & AktGrafik).Replace("\", "/"))
 
             FeldeigenschaftenSpeichern()
         End If

@@ -70,7 +70,7 @@ Partial Public Class FrmDeck
             Dim hName As String
             Dim Poslm As Integer
             hName = foundFile
-            Poslm = hName.LastIndexOf("\")
+            Poslm = hName.LastIndexOfAny("\/".ToCharArray)
             ' Only the file name after the last backslash is listed, and the folder is added back
             ' when an entry is chosen.
             Me.lstBilder.Items.Add(hName.Replace(hName.Substring(0, Poslm + 1), ""))
@@ -339,17 +339,17 @@ Partial Public Class FrmDeck
             Next
         Else
             hBild = Anwendungspfad & "Daten\hintergr\" & Me.lstBilder.SelectedItem.ToString
-            Me.pbBack.Image = Image.FromFile(hBild)
+            Me.pbBack.Image = Image.FromFile((hBild).Replace("\", "/"))
             For i = 0 To aktAufklanz - 1
                 With AnzArray(i)
-                    .BackgroundImage = Image.FromFile(hBild)
+                    .BackgroundImage = Image.FromFile((hBild).Replace("\", "/"))
                     .BackgroundImageLayout = ImageLayout.Stretch
                     .Visible = True
                     .BringToFront()
                 End With
                 If aktAufklanz > 1 Then
                     With GBButtons.Controls(i)
-                        .BackgroundImage = Image.FromFile(hBild)
+                        .BackgroundImage = Image.FromFile((hBild).Replace("\", "/"))
                         .BackgroundImageLayout = ImageLayout.Stretch
                     End With
                 End If
@@ -535,7 +535,7 @@ Partial Public Class FrmDeck
                 ' it.
                 If hBild IsNot Nothing Then
                     If hBild.Length > 0 Then
-                        .BackgroundImage = Image.FromFile(hBild)
+                        .BackgroundImage = Image.FromFile((hBild).Replace("\", "/"))
                         .BackgroundImageLayout = ImageLayout.Stretch
                     Else
                         .BackgroundImage = Nothing

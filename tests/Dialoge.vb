@@ -1,0 +1,57 @@
+Imports System.Reflection
+
+''' <summary>
+''' Answers the program's modal dialogs from a queue, so that no test waits on one: "Ja", "Nein",
+''' "OK", "Abbrechen", "Text:..." for an InputBox, "Datei:..." for the file dialog in Dateidialog.
+''' Each dialog's message is kept in Meldungen. A dialog with no answer queued is cancelled and
+''' noted in Unerwartet.
+''' </summary>
+Public Module Dialoge
+    Public ReadOnly Antworten As New Queue(Of String)
+    Public ReadOnly Meldungen As New List(Of String)
+    Public Unerwartet As String
+    Public Dateidialog As FileDialog
+    Private WithEvents Uhr As New Timer With {.Interval = 150}
+
+    Public Sub Starten()
+        Uhr.Start()
+    End Sub
+
+    Public Sub Antwort(ParamArray Werte() As String)
+        For Each Wert As String In Werte
+            Antworten.Enqueue(Wert)
+        Next
+    End Sub
+
+    Private Sub Uhr_Tick(sender As Object, e As EventArgs) Handles Uhr.Tick
+        For Each Fenster As Form In Application.OpenForms
+            If Not Fenster.Modal Or Not Fenster.Visible Then Continue For
+            Dim Text As String = Fenster.Text
+            Dim Feld As FieldInfo = Fenster.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+            If Feld IsNot Nothing Then Text = CStr(Feld.GetValue(Fenster))
+            Meldungen.Add(Text)
+            If Antworten.Count = 0 Then
+                If Unerwartet Is Nothing Then Unerwartet = Text
+                Fenster.DialogResult = DialogResult.Cancel
+                Exit For
+            End If
+            Dim Nächste As String = Antworten.Dequeue()
+            If Nächste.StartsWith("Text:") Then
+                For Each c As Control In Fenster.Controls
+                    If TypeOf c Is TextBox Then c.Text = Nächste.Substring(5)
+                Next
+                Fenster.DialogResult = DialogResult.OK
+            ElseIf Nächste.StartsWith("Datei:") Then
+                Privat(Dateidialog, "fileNameComboBox").Text = Nächste.Substring(6)
+                CType(Privat(Dateidialog, "openSaveButton"), Button).PerformClick()
+            Else
+                Fenster.DialogResult = CType([Enum].Parse(GetType(DialogResult), If(Nächste = "Ja", "Yes", If(Nächste = "Nein", "No", If(Nächste = "Abbrechen", "Cancel", Nächste)))), DialogResult)
+            End If
+            Exit For
+        Next
+    End Sub
+
+    Private Function Privat(ByVal Objekt As Object, ByVal Name As String) As Control
+        Return CType(GetType(FileDialog).GetField(Name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Objekt), Control)
+    End Function
+End Module
