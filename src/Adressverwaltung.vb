@@ -363,6 +363,9 @@ Module Adressverwaltung
             If Neu Then
                 FrmDeck.DBlesen()
                 For z = 0 To FrmDeck.DGVAdressen.Rows.Count - 1
+                    FrmDeck.DGVAdressen.Rows(z).Visible = (FrmDeck.DGVAdressen.Rows(z).Cells(8).Value.ToString = AdrArt)
+                Next
+                For z = 0 To FrmDeck.DGVAdressen.Rows.Count - 1
                     If FrmDeck.DGVAdressen.Rows(z).Cells(1).Value.ToString = FrmDeck.tbName.Text And FrmDeck.DGVAdressen.Rows(z).Cells(2).Value.ToString = FrmDeck.tbZus.Text Then
                         FrmDeck.DGVAdressen.CurrentCell = FrmDeck.DGVAdressen.Rows(z).Cells(1)
                         FrmDeck.DgvAdressen_cellClick(sender, e)
@@ -432,7 +435,7 @@ Module Adressverwaltung
                 FrmDeck.LBLAdrAnz.Text = EmpfZahl & " gespeicherte Empfänger"
                 If EmpfZahl > 0 Then
                     For z = 0 To FrmDeck.DGVAdressen.Rows.Count - 1
-                        If FrmDeck.DGVAdressen.Item(8, rowmerker).Value.ToString = "a" Then
+                        If FrmDeck.DGVAdressen.Item(8, rowmerker).Value.ToString = "e" Then
                             FrmDeck.DgvAdressen_cellClick(sender, e)
                             Exit For
                         End If

@@ -150,9 +150,9 @@ Partial Public Class FrmDeck
             Next
             ' Sorting by name and running the cell click handler fills the form with the first
             ' visible recipient.
-            If DGVAdressen.DisplayedRowCount(False) > 0 Then
+            If DGVAdressen.Rows.GetRowCount(DataGridViewElementStates.Visible) > 0 Then
                 DGVAdressen.Sort(DGVAdressen.Columns(1), ListSortDirection.Ascending)
-                DGVAdressen.CurrentCell = DGVAdressen.FirstDisplayedCell
+                DGVAdressen.CurrentCell = DGVAdressen.Rows(DGVAdressen.Rows.GetFirstRow(DataGridViewElementStates.Visible)).Cells(1)
                 DgvAdressen_cellClick(sender, e)
             End If
             ' Recipients never carry a logo, so the logo controls are locked and the logo box
@@ -180,10 +180,10 @@ Partial Public Class FrmDeck
                     DGVAdressen.Rows(wW).Visible = False
                 End If
             Next
-            If DGVAdressen.DisplayedRowCount(False) > 0 Then
+            If DGVAdressen.Rows.GetRowCount(DataGridViewElementStates.Visible) > 0 Then
                 i = DGVAdressen.DisplayedRowCount(False)
                 DGVAdressen.Sort(DGVAdressen.Columns(1), ListSortDirection.Ascending)
-                DGVAdressen.CurrentCell = DGVAdressen.FirstDisplayedCell
+                DGVAdressen.CurrentCell = DGVAdressen.Rows(DGVAdressen.Rows.GetFirstRow(DataGridViewElementStates.Visible)).Cells(1)
                 DgvAdressen_cellClick(sender, e)
             End If
             GBAbslogo.Enabled = False
@@ -312,6 +312,23 @@ Partial Public Class FrmDeck
     Private Sub CMDneuLogo_Click(sender As Object, e As EventArgs) Handles CMDneuLogo.Click
         Adressverwaltung.NeuesLogo()
     End Sub
+    Private Sub CmdLogolösch_Click(sender As Object, e As EventArgs) Handles CmdLogolösch.Click
+        If LogoListBox.SelectedIndex = -1 Then Exit Sub
+        If MessageBox.Show("Logo '" & LogoListBox.SelectedItem.ToString & "' löschen?", "Logo löschen", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
+            PBAbsLogo.Image = Nothing
+            File.Delete(Anwendungspfad & "Logos\" & LogoListBox.SelectedItem.ToString)
+            LogoListBox.Items.RemoveAt(LogoListBox.SelectedIndex)
+        End If
+    End Sub
+    Private Sub CmdalleLogoslösch_Click(sender As Object, e As EventArgs) Handles CmdalleLogoslösch.Click
+        If MessageBox.Show("Alle Logos löschen?", "Logos löschen", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
+            PBAbsLogo.Image = Nothing
+            For Each Logo As String In LogoListBox.Items
+                File.Delete(Anwendungspfad & "Logos\" & Logo)
+            Next
+            LogoListBox.Items.Clear()
+        End If
+    End Sub
     Private Sub NeueAdresseToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NeueAdrToolStripMenuItem.Click
         ToolstripbuttonNeueAdr_Click(sender, e)
     End Sub
@@ -344,7 +361,7 @@ Partial Public Class FrmDeck
         ToolStripButtonAdrSchieb.Enabled = False
         tbName.Select()
     End Sub
-    Private Sub ToolStripButtonAdrLösch_Click(sender As Object, e As EventArgs) Handles ToolStripButtonAdrLösch.Click
+    Private Sub ToolStripButtonAdrLösch_Click(sender As Object, e As EventArgs) Handles ToolStripButtonAdrLösch.Click, AdrLöschenToolStripMenuItem.Click
         Adressverwaltung.AdresseLöschen()
     End Sub
     Private Sub ToolStripButtonAlleAdrLösch_Click(sender As Object, e As EventArgs) Handles ToolStripButtonAlleAdrLösch.Click
@@ -356,7 +373,7 @@ Partial Public Class FrmDeck
     Private Sub ToolStripButtonAdrSchieb_Click(sender As Object, e As EventArgs) Handles ToolStripButtonAdrSchieb.Click
         Adressverwaltung.AdrVerschieben()
     End Sub
-    Private Sub ToolStripButtonAdrSpeich_Click(sender As Object, e As EventArgs) Handles ToolStripButtonAdrSpeich.Click
+    Private Sub ToolStripButtonAdrSpeich_Click(sender As Object, e As EventArgs) Handles ToolStripButtonAdrSpeich.Click, AdresseSpeichernToolStripMenuItem.Click
         Adressverwaltung.AdresseSpeichern()
         Timer1Sec.Start()
         ' Gold colour and the OK image give visible feedback for the save, started together with
@@ -364,7 +381,7 @@ Partial Public Class FrmDeck
         ToolStripButtonAdrSpeich.BackColor = Color.Gold
         ToolStripButtonAdrSpeich.Image = PBOK.Image
     End Sub
-    Private Sub ToolStripButtonAdrÜbern_Click(sender As Object, e As EventArgs) Handles ToolStripButtonAdrÜbern.Click
+    Private Sub ToolStripButtonAdrÜbern_Click(sender As Object, e As EventArgs) Handles ToolStripButtonAdrÜbern.Click, DGVAdressen.CellDoubleClick
         ' Refuses the transfer of a sender with the logo box checked while no picture in lstBilder
         ' is selected.
         If RBAbsender.Checked = True And CHKLogo.Checked = True And lstBilder.SelectedIndex = -1 Then

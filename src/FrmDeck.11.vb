@@ -182,6 +182,10 @@ Partial Public Class FrmDeck
         If SerieOrt.Tag.ToString.Contains("*0*") Then SerieOrt.Text = AdrOrt(HScrollBarSerie.Value - 1)
     End Sub
 
+    Private Sub TbFormverw_Click(sender As Object, e As EventArgs) Handles tbFormverw.Click
+        TabControl1.SelectedIndex = 1
+    End Sub
+
     Private Sub TBFormularinfo_Click(sender As Object, e As EventArgs) Handles TBFormularinfo.Click
         RTBinfo.Visible = True
     End Sub

@@ -94,7 +94,7 @@ Partial Public Class FrmDeck
             reader = cmd.ExecuteReader
             Do While reader.Read
                 If CInt(reader.Item("index").ToString) > prüfIndex Then
-                    prüfIndex = CInt(reader.Item("index").ToString) + 1
+                    prüfIndex = CInt(reader.Item("index").ToString)
                 End If
             Loop
             reader.Close()
@@ -150,7 +150,7 @@ Partial Public Class FrmDeck
         reader = cmd.ExecuteReader
         Do While reader.Read
             If CInt(reader.Item("index").ToString) > prüfIndex Then
-                prüfIndex = CInt(reader.Item("index").ToString) + 1
+                prüfIndex = CInt(reader.Item("index").ToString)
             End If
         Loop
         reader.Close()
@@ -247,7 +247,7 @@ Partial Public Class FrmDeck
                     Tex = "Empfängerzusatz"
                     BacColor = ColorTranslator.ToHtml(Color.Ivory)
                 Case 2
-                    name = "EmpfStraße"
+                    name = "EmpfStr"
                     legend = "Empfängerstraße"
                     Tex = "Empfängerstraße"
                     BacColor = ColorTranslator.ToHtml(Color.Ivory)

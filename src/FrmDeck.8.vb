@@ -602,7 +602,7 @@ Partial Public Class FrmDeck
                 cmd.Connection = con
                 con.Open()
                 Try
-                    cmd.CommandText = "delete from " & aktAufkl & " where name = 'AbsName' or name = 'AbsZusatz' or name = 'AbsStr' or name = 'AbsOrt'"
+                    cmd.CommandText = "delete from " & aktAufkl & " where name = 'AbsName' or name = 'AbsZusatz' or name = 'AbsStraße' or name = 'AbsOrt'"
                     cmd.ExecuteNonQuery()
                     AbsVorh = False
                 Catch ex As Exception

@@ -455,7 +455,7 @@ Partial Public Class FrmDeck
 
         'neuen Formlareintrag in Dataview ergänzen
         DgvFormulare.Rows.Add("", NeuAufkl, CStr(aktHöhe), CStr(aktBreite), CStr(aktAufklanz), CStr(aktinZei), CStr(aktinSpa), aktbackbild, CStr(aktHochkant),
-                              CStr(aktRdoben), CStr(aktRdlinks), CStr(aktzwSpalt), CStr(aktzwZeil), aktPapiergröße, aktDrucker, aktbackColor, aktDruckqualität,
+                              CStr(aktRdoben), CStr(aktRdlinks), CStr(aktzwZeil), CStr(aktzwSpalt), aktPapiergröße, aktDrucker, aktbackColor, aktDruckqualität,
                               aktZoom, aktLiReBü)
         ' The row just added has an empty Auto because the value assigned by the database is not
         ' read back. Re-sorting by etik keeps the grid in the same order the load query uses.

@@ -597,7 +597,7 @@ Public Class FrmQuelle
                     End If
                 End If
 
-                If TBox.Name = "EmpfStraße" Then
+                If TBox.Name = "EmpfStr" Then
                     SerieStr = TBox
                     If SerieStr.Tag.ToString.Contains("*0*") Then
                         SerieStr.Text = AdrStr(0)

@@ -1,6 +1,6 @@
 ' Stand-in for the COM libraries ADODB (connection), ADOX (catalog: create a table, add and drop a
 ' column) and JRO (compact the database), which this machine does not have. They work on the
-' same SQLite file as the OleDb stand-in.
+' same SQLite file as the OleDb stand-in. Text columns compare without regard to case, as Jet's do.
 Imports Mono.Data.Sqlite
 
 Namespace ADODB
@@ -135,7 +135,7 @@ Namespace ADOX
                 Select Case Type
                     Case DataTypeEnum.adInteger : Return "[" & Name & "] INTEGER"
                     Case DataTypeEnum.adSingle : Return "[" & Name & "] REAL"
-                    Case Else : Return "[" & Name & "] VARCHAR(" & If(DefinedSize > 0, DefinedSize, 255) & ")"
+                    Case Else : Return "[" & Name & "] VARCHAR(" & If(DefinedSize > 0, DefinedSize, 255) & ") COLLATE NOCASE"
                 End Select
             End Get
         End Property

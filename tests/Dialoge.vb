@@ -2,7 +2,8 @@ Imports System.Reflection
 
 ''' <summary>
 ''' Answers the program's modal dialogs from a queue, so that no test waits on one: "Ja", "Nein",
-''' "OK", "Abbrechen", "Text:..." for an InputBox, "Datei:..." for the file dialog in Dateidialog.
+''' "OK", "Abbrechen", "Text:..." for an InputBox, "Datei:..." for the file dialog and "Farbe:..." for
+''' the colour dialog in Dialog.
 ''' Each dialog's message is kept in Meldungen. A dialog with no answer queued is cancelled and
 ''' noted in Unerwartet.
 ''' </summary>
@@ -10,8 +11,10 @@ Public Module Dialoge
     Public ReadOnly Antworten As New Queue(Of String)
     Public ReadOnly Meldungen As New List(Of String)
     Public Unerwartet As String
-    Public Dateidialog As FileDialog
+    Public Dialog As CommonDialog
     Private WithEvents Uhr As New Timer With {.Interval = 150}
+    Private Gesehen As Form
+    Private Seit As Date
 
     Public Sub Starten()
         Uhr.Start()
@@ -35,6 +38,9 @@ Public Module Dialoge
                 Fenster.DialogResult = DialogResult.Cancel
                 Exit For
             End If
+            ' A file dialog makes thumbnails in a thread of its own; closing it meanwhile can hang.
+            If Not Fenster Is Gesehen Then Gesehen = Fenster : Seit = Date.Now
+            If Antworten.Peek.StartsWith("Datei:") And Date.Now < Seit.AddSeconds(1.5) Then Exit For
             Dim Nächste As String = Antworten.Dequeue()
             If Nächste.StartsWith("Text:") Then
                 For Each c As Control In Fenster.Controls
@@ -42,8 +48,11 @@ Public Module Dialoge
                 Next
                 Fenster.DialogResult = DialogResult.OK
             ElseIf Nächste.StartsWith("Datei:") Then
-                Privat(Dateidialog, "fileNameComboBox").Text = Nächste.Substring(6)
-                CType(Privat(Dateidialog, "openSaveButton"), Button).PerformClick()
+                Privat(Dialog, "fileNameComboBox").Text = Nächste.Substring(6)
+                CType(Privat(Dialog, "openSaveButton"), Button).PerformClick()
+            ElseIf Nächste.StartsWith("Farbe:") Then
+                CType(Dialog, ColorDialog).Color = Color.FromName(Nächste.Substring(6))
+                Fenster.DialogResult = DialogResult.OK
             Else
                 Fenster.DialogResult = CType([Enum].Parse(GetType(DialogResult), If(Nächste = "Ja", "Yes", If(Nächste = "Nein", "No", If(Nächste = "Abbrechen", "Cancel", Nächste)))), DialogResult)
             End If

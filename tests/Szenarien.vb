@@ -1,3 +1,6 @@
+Imports System.IO
+Imports System.Reflection
+
 ''' <summary>One scenario a job, run by the Treiber inside the program.</summary>
 Public Module Szenarien
     Private ReadOnly Property Deck As FrmDeck
@@ -7,8 +10,24 @@ Public Module Szenarien
     End Property
 
     ''' <summary>Ein Feld des Etiketts nach seinem Namen.</summary>
-    Public Function Feld(ByVal Name As String) As Control
+    Private Function Feld(ByVal Name As String) As Control
         Return Deck.pbBack.Controls(Name)
+    End Function
+
+    ''' <summary>Raises a control's event as the user's action would, through its On... method.</summary>
+    Private Sub Auslösen(ByVal Ziel As Object, ByVal Ereignis As String, ByVal Argument As EventArgs)
+        Dim Methode As MethodInfo = Ziel.GetType.GetMethod("On" & Ereignis, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance, Nothing, {Argument.GetType}, Nothing)
+        If Methode Is Nothing Then Methode = Ziel.GetType.GetMethod("On" & Ereignis, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance)
+        Methode.Invoke(Ziel, {Argument})
+        Application.DoEvents()
+    End Sub
+
+    Private Sub Maus(ByVal Ziel As Control, ByVal Ereignis As String, ByVal Taste As MouseButtons, ByVal x As Integer, ByVal y As Integer)
+        Auslösen(Ziel, Ereignis, New MouseEventArgs(Taste, 1, x, y, 0))
+    End Sub
+
+    Private Function Anzahl(ByVal Tabelle As String, Optional ByVal Bedingung As String = "1 = 1") As Integer
+        Return CInt(Wert("select count(*) from [" & Tabelle & "] where " & Bedingung))
     End Function
 
     Public Sub J01_Start()
@@ -25,5 +44,282 @@ Public Module Szenarien
         Assert.Equal("PDF", Deck.DGVDrucker.Item(0, 0).Value)
         Assert.Contains("Custom", Deck.CBDruckqualität.Items.Cast(Of String))
         Assert.Empty(Dialoge.Meldungen)
+    End Sub
+
+    Public Sub J02_Schließen()
+        Deck.Width = 1200
+        Deck.Height = 800
+    End Sub
+
+    Public Sub Nachher_J02_Schließen()
+        Assert.Equal("1200", Wert("select breite from sysnutzer where ID = 1"))
+        Assert.Equal("800", Wert("select höhe from sysnutzer where ID = 1"))
+        Assert.Equal("Adressetikett", Wert("select letzte1 from sysnutzer where ID = 1"))
+        Assert.False(File.Exists(Path.Combine(Ordner, "Daten", "neuDB.accdb")))
+        Assert.Equal(11, Anzahl("Adressetikett"))
+    End Sub
+
+    Public Sub J03_FormularWählen()
+        Deck.CBEtiketten.SelectedItem = "Briefumschlag"
+        Assert.Equal("Briefumschlag", aktAufkl)
+        Assert.Equal(CInt(220 / 0.264583333333334), Deck.pbBack.Width)
+        Assert.False(Deck.GBButtons.Visible)
+        Assert.True(Deck.optQuer.Checked)
+        Assert.Equal("Envelope DL", Deck.CBPapierformat.SelectedItem)
+        Assert.NotNull(Deck.pbBack.Image)
+        Assert.Equal("Drucksache", Feld("Text").Text)
+        Assert.Equal("Briefumschlag", Deck.ZuletztGeöffnetToolStripMenuItem.DropDownItems(0).Text)
+        Deck.CBEtiketten.SelectedItem = "Adressetikett"
+        Assert.Equal(24, Deck.GBButtons.Controls.Count)
+        Assert.Equal("Adressetikett", Deck.ZuletztGeöffnetToolStripMenuItem.DropDownItems(0).Text)
+        Assert.Equal("Briefumschlag", Deck.ZuletztGeöffnetToolStripMenuItem.DropDownItems(1).Text)
+    End Sub
+
+    Public Sub J04_ZuletztGeöffnet()
+        Deck.ZuletztGeöffnetToolStripMenuItem.DropDownItems(1).PerformClick()
+        Assert.Equal("Briefumschlag", aktAufkl)
+        Assert.Equal("Briefumschlag", Deck.CBEtiketten.SelectedItem)
+        Deck.ZuletztGeöffnetToolStripMenuItem.DropDownItems(2).Text = "Gibt es nicht"
+        Antwort("OK")
+        Deck.ZuletztGeöffnetToolStripMenuItem.DropDownItems(2).PerformClick()
+        Assert.Contains("Das Formular 'Gibt es nicht' ist nicht mehr vorhanden!", Meldungen)
+        Assert.Equal("Briefumschlag", aktAufkl)
+    End Sub
+
+    Public Sub J05_Textfeld()
+        Deck.tbText.PerformClick()
+        Assert.Equal(2, Anzahl("Adressetikett", "name = 'Text'"))
+        Dim Neu As Control = Deck.pbBack.Controls.Cast(Of Control).First(Function(c) c.Name = "Text")
+        Assert.Equal(Wert("select max([index]) from Adressetikett"), Neu.Tag.ToString.Split("*"c)(0))
+    End Sub
+
+    Public Sub J06_Grafik()
+        Dim Datei As String = Path.Combine(Path.GetTempPath, "neu_" & Process.GetCurrentProcess.Id & ".png")
+        File.Copy(Path.Combine(Ordner, "pics", "muster.png"), Datei, True)
+        Dialoge.Dialog = Deck.OpenFileDialog1
+        Antwort("Datei:" & Datei)
+        Deck.tbGrafik.PerformClick()
+        Assert.True(File.Exists(Path.Combine(Ordner, "pics", Path.GetFileName(Datei))))
+        Assert.Equal(1, Anzahl("Adressetikett", "art = 'bild' and grafik = '" & Path.GetFileName(Datei) & "'"))
+        Assert.NotNull(CType(Deck.pbBack.Controls("Bild"), PictureBox).Image)
+    End Sub
+
+    Public Sub J07_Linien()
+        Deck.tbSenk.PerformClick()
+        Assert.Equal(Wert("select max([index]) from Adressetikett"), Feld("Linie|").Tag.ToString.Split("*"c)(0))
+        Deck.tbWaag.PerformClick()
+        Assert.Equal(2, Anzahl("Adressetikett", "name = 'Linie--'"))
+        Dim Neu As Control = Deck.pbBack.Controls.Cast(Of Control).First(Function(c) c.Name = "Linie--")
+        Assert.Equal(Wert("select max([index]) from Adressetikett"), Neu.Tag.ToString.Split("*"c)(0))
+        Assert.True(Neu.Width > Neu.Height)
+    End Sub
+
+    Public Sub J08_Blöcke()
+        Maus(Feld("EmpfOrt"), "MouseDown", MouseButtons.Right, 2, 2)
+        Antwort("Ja")
+        Deck.Cmdlösch.PerformClick()
+        Assert.Equal(0, Anzahl("Adressetikett", "name like 'Empf%'"))
+        Assert.True(Deck.Empfblock.Enabled)
+        Deck.Empfblock.PerformClick()
+        Assert.False(Deck.Empfblock.Enabled)
+        Assert.Equal(4, Anzahl("Adressetikett", "name in ('EmpfName', 'EmpfZusatz', 'EmpfStr', 'EmpfOrt')"))
+        Assert.NotNull(Feld("EmpfStr"))
+        Maus(Feld("AbsName"), "MouseDown", MouseButtons.Right, 2, 2)
+        Antwort("Ja")
+        Deck.Cmdlösch.PerformClick()
+        Assert.Equal(0, Anzahl("Adressetikett", "name like 'Abs%'"))
+        Deck.ABlock.PerformClick()
+        Assert.False(Deck.ABlock.Enabled)
+        Assert.Equal(4, Anzahl("Adressetikett", "name in ('AbsName', 'AbsZusatz', 'AbsStraße', 'AbsOrt')"))
+    End Sub
+
+    Public Sub J09_Ziehen()
+        Dim Empfänger As Control = Feld("EmpfName")
+        Dim Links As Integer = Empfänger.Left
+        Maus(Empfänger, "MouseDown", MouseButtons.Left, 5, 5)
+        Maus(Empfänger, "MouseMove", MouseButtons.Left, 25, 15)
+        Maus(Empfänger, "MouseUp", MouseButtons.Left, 25, 15)
+        Assert.Equal(Links + 20, Empfänger.Left)
+        Assert.Equal(Math.Round((Links + 20) * 0.264583333333334 / 2, 1), CDbl(Wert("select links from Adressetikett where name = 'EmpfName'")))
+        ' nach rechts aus dem Etikett gezogen: wieder am rechten Rand
+        Maus(Empfänger, "MouseDown", MouseButtons.Left, 5, 5)
+        Maus(Empfänger, "MouseMove", MouseButtons.Left, 500, 5)
+        Maus(Empfänger, "MouseUp", MouseButtons.Left, 500, 5)
+        Assert.Equal(Deck.pbBack.Left + Deck.pbBack.Width - Empfänger.Width, Empfänger.Left)
+    End Sub
+
+    Public Sub J10_Tippen()
+        Maus(Feld("Text"), "MouseDown", MouseButtons.Left, 2, 2)
+        Maus(Feld("Text"), "MouseUp", MouseButtons.Left, 2, 2)
+        Feld("Text").Text = "Hallo Welt"
+        Assert.Equal("Hallo Welt", Wert("select textinh from Adressetikett where name = 'Text'"))
+    End Sub
+
+    Public Sub J11_Werkzeug()
+        Maus(Feld("Text"), "MouseDown", MouseButtons.Right, 2, 2)
+        Assert.True(Deck.GbWerkzeug.Visible)
+        Deck.NuUpdBreite.Value = 30
+        Assert.Equal("30", Wert("select breite from Adressetikett where name = 'Text'"))
+        Deck.NuUpDOben.Value = 20
+        Assert.Equal(CInt(20 / 0.264583333333334 * 2), Feld("Text").Top)
+        Deck.Cmdlinks.PerformClick()
+        Assert.Equal(CStr(CInt(HorizontalAlignment.Left)), Wert("select align from Adressetikett where name = 'Text'"))
+        Deck.CmdzentrW.PerformClick()
+        Assert.Equal((Deck.pbBack.Width - Feld("Text").Width) \ 2, Feld("Text").Left, 2)
+        Dialoge.Dialog = Deck.ColorDialog1
+        Antwort("Farbe:Green")
+        Deck.CmdForecolor.PerformClick()
+        Assert.Equal("Green", Wert("select forecolor from Adressetikett where name = 'Text'"))
+        Deck.CMDAusblend.PerformClick()
+        Assert.Equal("1", Wert("select ausblend from Adressetikett where name = 'Text'"))
+        Deck.CMDeinblend.PerformClick()
+        Assert.Equal("0", Wert("select ausblend from Adressetikett where name = 'Text'"))
+        Antwort("Nein")
+        Deck.Cmdlösch.PerformClick()
+        Assert.Equal(1, Anzahl("Adressetikett", "name = 'Text'"))
+        Antwort("Ja")
+        Deck.Cmdlösch.PerformClick()
+        Assert.Equal(0, Anzahl("Adressetikett", "name = 'Text'"))
+        Assert.Null(Feld("Text"))
+        Maus(Feld("EmpfName"), "MouseDown", MouseButtons.Right, 2, 2)
+        Deck.CMDAdrEinf.PerformClick()
+        Assert.Equal(2, Deck.TabControl1.SelectedIndex)
+        Assert.True(Deck.RBEmpfänger.Checked)
+    End Sub
+
+    Public Sub J12_Zoom()
+        Deck.tbZoom.PerformClick()
+        Assert.True(Deck.TBarZoom.Visible)
+        Deck.TBarZoom.Value = 5
+        Auslösen(Deck.TBarZoom, "Scroll", EventArgs.Empty)
+        Assert.Equal(1.0, Zoom)
+        Assert.Equal(CInt(70 / 0.264583333333334), Deck.pbBack.Width)
+        Assert.Equal("1", Wert("select zoom from sysetik where etik = 'Adressetikett'"))
+    End Sub
+
+    Public Sub J13_Formularinfo()
+        Deck.TBFormularinfo.PerformClick()
+        Assert.True(Deck.RTBinfo.Visible)
+        Assert.Contains("Drucker: PDF", Deck.RTBinfo.Text)
+        Assert.Contains("Etiketten/Zeile: 3", Deck.RTBinfo.Text)
+    End Sub
+
+    ''' <summary>Tab Adressen, Empfänger oder Absender gewählt, die Zeile mit diesem Namen angeklickt.</summary>
+    Private Sub Adresse(ByVal Art As RadioButton, ByVal Name As String)
+        Deck.TabControl1.SelectedIndex = 2
+        Application.DoEvents()
+        Art.Checked = False
+        Art.Checked = True
+        Application.DoEvents()
+        Dim Zeile As DataGridViewRow = Deck.DGVAdressen.Rows.Cast(Of DataGridViewRow).First(Function(z) z.Cells(1).Value.ToString = Name)
+        Deck.DGVAdressen.CurrentCell = Zeile.Cells(1)
+        Auslösen(Deck.DGVAdressen, "CellClick", New DataGridViewCellEventArgs(1, Zeile.Index))
+    End Sub
+
+    Public Sub J26_Adressbuch()
+        Deck.TabControl1.SelectedIndex = 2
+        Application.DoEvents()
+        Deck.RBEmpfänger.Checked = True
+        Assert.Equal("3 gespeicherte Empfänger", Deck.LBLAdrAnz.Text)
+        Assert.Equal(3, Deck.DGVAdressen.Rows.Cast(Of DataGridViewRow).Count(Function(z) z.Visible))
+        Assert.Equal("Anna Schmidt", Deck.tbName.Text)
+        Deck.RBAbsender.Checked = True
+        Assert.Equal("2 gespeicherte Absender", Deck.LBLAdrAnz.Text)
+        Adresse(Deck.RBAbsender, "Erika Musterfrau")
+        Assert.Equal("Hauptstraße 1", Deck.tbStr.Text)
+        Assert.Equal("firma.png", Deck.LogoListBox.SelectedItem)
+        Assert.NotNull(Deck.PBAbsLogo.Image)
+    End Sub
+
+    Public Sub J27_AdresseSpeichern()
+        Adresse(Deck.RBEmpfänger, "Anna Schmidt")
+        Deck.ToolstripbuttonNeueAdr.PerformClick()
+        Deck.tbName.Text = "Karl Klein"
+        Deck.tbStr.Text = "Ufer 2"
+        Deck.tbOrt.Text = "24103 Kiel"
+        Deck.AdresseSpeichernToolStripMenuItem.PerformClick()
+        Assert.Equal(1, Anzahl("sysadr", "name = 'Karl Klein' and str = 'Ufer 2' and adrart = 'e'"))
+        Adresse(Deck.RBEmpfänger, "Anna Schmidt")
+        Deck.tbOrt.Text = "50668 Köln"
+        Deck.ToolStripButtonAdrSpeich.PerformClick()
+        Assert.Equal("50668 Köln", Wert("select ort from sysadr where name = 'Anna Schmidt'"))
+        Assert.Equal(6, Anzahl("sysadr"))
+    End Sub
+
+    Public Sub J28_AdresseLöschen()
+        Adresse(Deck.RBEmpfänger, "Max Mustermann")
+        Antwort("Nein")
+        Deck.AdrLöschenToolStripMenuItem.PerformClick()
+        Assert.Equal(1, Anzahl("sysadr", "name = 'Max Mustermann'"))
+        Antwort("Ja")
+        Deck.AdrLöschenToolStripMenuItem.PerformClick()
+        Assert.Equal(0, Anzahl("sysadr", "name = 'Max Mustermann'"))
+        Assert.Equal("2 gespeicherte Empfänger", Deck.LBLAdrAnz.Text)
+        Assert.Equal("Peter Weber", Deck.tbName.Text)
+        Antwort("Ja")
+        Deck.ToolStripButtonAlleAdrLösch.PerformClick()
+        Assert.Equal(0, Anzahl("sysadr", "adrart = 'e'"))
+        Assert.Equal(2, Anzahl("sysadr", "adrart = 'a'"))
+    End Sub
+
+    Public Sub J29_VerschiebenKopieren()
+        Adresse(Deck.RBEmpfänger, "Peter Weber")
+        Deck.ToolStripButtonAdrKop.PerformClick()
+        Assert.Equal("Peter Weber" & Environment.NewLine & "c/o Familie Braun" & Environment.NewLine & "Lindenallee 3" & Environment.NewLine & "20095 Hamburg", Clipboard.GetText)
+        Antwort("OK")
+        Deck.AdrNachVerschiebenToolStripMenuItem.PerformClick()
+        Assert.Equal("a", Wert("select adrart from sysadr where name = 'Peter Weber'"))
+        Assert.Contains("Verschieben nach 'Absender' erfolgreich!", Meldungen)
+    End Sub
+
+    Public Sub J30_Übernahme()
+        Adresse(Deck.RBEmpfänger, "Peter Weber")
+        Auslösen(Deck.DGVAdressen, "CellDoubleClick", New DataGridViewCellEventArgs(1, Deck.DGVAdressen.CurrentRow.Index))
+        Assert.Equal(0, Deck.TabControl1.SelectedIndex)
+        Assert.Equal("Peter Weber", Feld("EmpfName").Text)
+        Assert.Equal("Lindenallee 3", Wert("select textinh from Adressetikett where name = 'EmpfStr'"))
+        Adresse(Deck.RBAbsender, "Verein Sonnenschein e.V.")
+        Deck.ToolStripButtonAdrÜbern.PerformClick()
+        Assert.Equal("Am Markt 7", Wert("select textinh from Adressetikett where name = 'AbsStraße'"))
+        ' Absender mit Logo und Adresse
+        Adresse(Deck.RBAbsender, "Erika Musterfrau")
+        Deck.CHKLogo.Checked = True
+        Deck.RBmitAdresse.Checked = True
+        Deck.ToolStripButtonAdrÜbern.PerformClick()
+        Assert.NotNull(Feld("Absenderlogo"))
+        Assert.Equal("firma.png", Wert("select grafik from Adressetikett where name = 'Absenderlogo'"))
+        Assert.Equal("1", Wert("select ausblend from Adressetikett where name = 'AbsName'"))
+        ' nur das Logo
+        Adresse(Deck.RBAbsender, "Erika Musterfrau")
+        Deck.CHKLogo.Checked = True
+        Deck.RBnurGrafik.Checked = True
+        Deck.ToolStripButtonAdrÜbern.PerformClick()
+        Assert.Equal(1, Anzahl("Adressetikett", "name = 'Absenderlogo'"))
+        Assert.Equal(0, Anzahl("Adressetikett", "name like 'Abs%' and name <> 'Absenderlogo'"))
+        Assert.True(Deck.ABlock.Enabled)
+    End Sub
+
+    Public Sub J31_Logos()
+        Dim Datei As String = Path.Combine(Path.GetTempPath, "logo_" & Process.GetCurrentProcess.Id & ".png")
+        File.Copy(Path.Combine(Ordner, "Logos", "firma.png"), Datei, True)
+        Adresse(Deck.RBAbsender, "Verein Sonnenschein e.V.")
+        Deck.CHKLogo.Checked = True
+        Dialoge.Dialog = Deck.OpenFileDialog1
+        Antwort("Datei:" & Datei)
+        Deck.CMDneuLogo.PerformClick()
+        Assert.True(File.Exists(Path.Combine(Ordner, "Logos", Path.GetFileName(Datei))))
+        Assert.Equal(Path.GetFileName(Datei), Deck.LogoListBox.SelectedItem)
+        Assert.NotNull(Deck.PBAbsLogo.Image)
+        Antwort("Nein")
+        Deck.CmdLogolösch.PerformClick()
+        Assert.Equal(2, Deck.LogoListBox.Items.Count)
+        Antwort("Ja")
+        Deck.CmdLogolösch.PerformClick()
+        Assert.False(File.Exists(Path.Combine(Ordner, "Logos", Path.GetFileName(Datei))))
+        Assert.Equal(1, Deck.LogoListBox.Items.Count)
+        Antwort("Ja")
+        Deck.CmdalleLogoslösch.PerformClick()
+        Assert.Empty(Directory.GetFiles(Path.Combine(Ordner, "Logos")))
+        Assert.Equal(0, Deck.LogoListBox.Items.Count)
     End Sub
 End Module

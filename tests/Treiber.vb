@@ -35,12 +35,10 @@ Public Module Treiber
                 Fehlschlag = ex.InnerException
             End Try
         End If
-        If Fehlschlag Is Nothing Then
-            Console.WriteLine("BESTANDEN")
-            Return 0
-        End If
-        Console.WriteLine(Fehlschlag.ToString)
-        Return 1
+        Console.WriteLine(If(Fehlschlag Is Nothing, "BESTANDEN", Fehlschlag.ToString & Environment.NewLine & "Dialoge: " & String.Join(" | ", Dialoge.Meldungen)))
+        ' Exit also ends the threads that a file dialog leaves running.
+        Environment.Exit(If(Fehlschlag Is Nothing, 0, 1))
+        Return 0
     End Function
 
     ''' <summary>Daten\etik.accdb neu aus etik.sql, dazu die Beispielbilder, Logos und Hintergründe.</summary>

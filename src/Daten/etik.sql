@@ -1,20 +1,20 @@
 -- Beispieldatenbank: der Build legt daraus Daten/etik.accdb an (SQLite, siehe README).
-CREATE TABLE sysnutzer (ID INTEGER PRIMARY KEY, aktaufkl VARCHAR(255), version VARCHAR(50), [höhe] VARCHAR(10), breite VARCHAR(10),
-  letzte1 VARCHAR(255), letzte2 VARCHAR(255), letzte3 VARCHAR(255), letzte4 VARCHAR(255), letzte5 VARCHAR(255));
+CREATE TABLE sysnutzer (ID INTEGER PRIMARY KEY, aktaufkl VARCHAR(255) COLLATE NOCASE, version VARCHAR(50) COLLATE NOCASE, [höhe] VARCHAR(10) COLLATE NOCASE, breite VARCHAR(10) COLLATE NOCASE,
+  letzte1 VARCHAR(255) COLLATE NOCASE, letzte2 VARCHAR(255) COLLATE NOCASE, letzte3 VARCHAR(255) COLLATE NOCASE, letzte4 VARCHAR(255) COLLATE NOCASE, letzte5 VARCHAR(255) COLLATE NOCASE);
 INSERT INTO sysnutzer VALUES (1, 'Adressetikett', '1.0', '900', '1300', 'Adressetikett', 'Briefumschlag', '', '', '');
 
-CREATE TABLE sysetik (Auto INTEGER PRIMARY KEY AUTOINCREMENT, etik VARCHAR(255), [höhe] VARCHAR(10), breite VARCHAR(10), aufklanz VARCHAR(10),
-  inzei VARCHAR(10), inspa VARCHAR(10), bild VARCHAR(255), hoch VARCHAR(10), rdoben VARCHAR(10), rdlinks VARCHAR(10), zwzeil VARCHAR(10),
-  zwspalt VARCHAR(10), [papiergröße] VARCHAR(255), ltztdrucker VARCHAR(255), backcolor VARCHAR(255), [druckqualität] VARCHAR(255),
-  zoom VARCHAR(10), lire VARCHAR(255));
+CREATE TABLE sysetik (Auto INTEGER PRIMARY KEY AUTOINCREMENT, etik VARCHAR(255) COLLATE NOCASE, [höhe] VARCHAR(10) COLLATE NOCASE, breite VARCHAR(10) COLLATE NOCASE, aufklanz VARCHAR(10) COLLATE NOCASE,
+  inzei VARCHAR(10) COLLATE NOCASE, inspa VARCHAR(10) COLLATE NOCASE, bild VARCHAR(255) COLLATE NOCASE, hoch VARCHAR(10) COLLATE NOCASE, rdoben VARCHAR(10) COLLATE NOCASE, rdlinks VARCHAR(10) COLLATE NOCASE, zwzeil VARCHAR(10) COLLATE NOCASE,
+  zwspalt VARCHAR(10) COLLATE NOCASE, [papiergröße] VARCHAR(255) COLLATE NOCASE, ltztdrucker VARCHAR(255) COLLATE NOCASE, backcolor VARCHAR(255) COLLATE NOCASE, [druckqualität] VARCHAR(255) COLLATE NOCASE,
+  zoom VARCHAR(10) COLLATE NOCASE, lire VARCHAR(255) COLLATE NOCASE);
 INSERT INTO sysetik (etik, [höhe], breite, aufklanz, inzei, inspa, bild, hoch, rdoben, rdlinks, zwzeil, zwspalt, [papiergröße], ltztdrucker, backcolor, [druckqualität], zoom, lire)
   VALUES ('Adressetikett', '37', '70', '24', '3', '8', '0', '1', '0', '0', '0', '0', 'A4', 'PDF', '0', 'Custom', '2', '1');
 INSERT INTO sysetik (etik, [höhe], breite, aufklanz, inzei, inspa, bild, hoch, rdoben, rdlinks, zwzeil, zwspalt, [papiergröße], ltztdrucker, backcolor, [druckqualität], zoom, lire)
   VALUES ('Briefumschlag', '110', '220', '1', '1', '1', 'umschlag.png', '0', '0', '0', '0', '0', 'Envelope DL', 'PDF', '0', 'Custom', '1', '1');
 
-CREATE TABLE [Adressetikett] ([index] INTEGER PRIMARY KEY AUTOINCREMENT, name VARCHAR(255), art VARCHAR(50), links VARCHAR(10), breite VARCHAR(10),
-  oben VARCHAR(10), [höhe] VARCHAR(10), font VARCHAR(250), fontsize REAL, format INTEGER, forecolor VARCHAR(255), backcolor VARCHAR(255),
-  align VARCHAR(10), textinh VARCHAR(255), grafik VARCHAR(255), ausblend VARCHAR(10));
+CREATE TABLE [Adressetikett] ([index] INTEGER PRIMARY KEY AUTOINCREMENT, name VARCHAR(255) COLLATE NOCASE, art VARCHAR(50) COLLATE NOCASE, links VARCHAR(10) COLLATE NOCASE, breite VARCHAR(10) COLLATE NOCASE,
+  oben VARCHAR(10) COLLATE NOCASE, [höhe] VARCHAR(10) COLLATE NOCASE, font VARCHAR(250) COLLATE NOCASE, fontsize REAL, format INTEGER, forecolor VARCHAR(255) COLLATE NOCASE, backcolor VARCHAR(255) COLLATE NOCASE,
+  align VARCHAR(10) COLLATE NOCASE, textinh VARCHAR(255) COLLATE NOCASE, grafik VARCHAR(255) COLLATE NOCASE, ausblend VARCHAR(10) COLLATE NOCASE);
 INSERT INTO [Adressetikett] (name, art, links, breite, oben, [höhe], font, fontsize, format, forecolor, backcolor, align, textinh, grafik, ausblend) VALUES
   ('AbsName', 'text', '2', '44', '1', '3', 'Arial', 5, 0, 'Black', 'Ivory', '0', 'Erika Musterfrau', '', '0'),
   ('AbsZusatz', 'text', '2', '44', '4', '3', 'Arial', 5, 0, 'Black', 'Ivory', '0', 'Buchhaltung', '', '0'),
@@ -28,9 +28,9 @@ INSERT INTO [Adressetikett] (name, art, links, breite, oben, [höhe], font, font
   ('Text', 'text', '48', '20', '1', '4', 'Arial', 5, 2, 'Red', 'White', '2', 'Eilt!', '', '0'),
   ('Bild (muster.png)', 'bild', '56', '12', '18', '12', '0', 0, 0, '', '', '0', '', 'muster.png', '0');
 
-CREATE TABLE [Briefumschlag] ([index] INTEGER PRIMARY KEY AUTOINCREMENT, name VARCHAR(255), art VARCHAR(50), links VARCHAR(10), breite VARCHAR(10),
-  oben VARCHAR(10), [höhe] VARCHAR(10), font VARCHAR(250), fontsize REAL, format INTEGER, forecolor VARCHAR(255), backcolor VARCHAR(255),
-  align VARCHAR(10), textinh VARCHAR(255), grafik VARCHAR(255), ausblend VARCHAR(10));
+CREATE TABLE [Briefumschlag] ([index] INTEGER PRIMARY KEY AUTOINCREMENT, name VARCHAR(255) COLLATE NOCASE, art VARCHAR(50) COLLATE NOCASE, links VARCHAR(10) COLLATE NOCASE, breite VARCHAR(10) COLLATE NOCASE,
+  oben VARCHAR(10) COLLATE NOCASE, [höhe] VARCHAR(10) COLLATE NOCASE, font VARCHAR(250) COLLATE NOCASE, fontsize REAL, format INTEGER, forecolor VARCHAR(255) COLLATE NOCASE, backcolor VARCHAR(255) COLLATE NOCASE,
+  align VARCHAR(10) COLLATE NOCASE, textinh VARCHAR(255) COLLATE NOCASE, grafik VARCHAR(255) COLLATE NOCASE, ausblend VARCHAR(10) COLLATE NOCASE);
 INSERT INTO [Briefumschlag] (name, art, links, breite, oben, [höhe], font, fontsize, format, forecolor, backcolor, align, textinh, grafik, ausblend) VALUES
   ('AbsName', 'text', '10', '80', '8', '5', 'Arial', 9, 0, 'Black', 'Ivory', '0', 'Erika Musterfrau', '', '0'),
   ('AbsZusatz', 'text', '10', '80', '13', '5', 'Arial', 9, 0, 'Black', 'Ivory', '0', 'Buchhaltung', '', '0'),
@@ -44,8 +44,8 @@ INSERT INTO [Briefumschlag] (name, art, links, breite, oben, [höhe], font, font
   ('Text', 'text', '10', '60', '40', '6', 'Arial', 10, 2, 'Blue', 'White', '0', 'Drucksache', '', '0'),
   ('Bild (muster.png)', 'bild', '190', '20', '8', '20', '0', 0, 0, '', '', '0', '', 'muster.png', '0');
 
-CREATE TABLE sysadr (auto INTEGER PRIMARY KEY AUTOINCREMENT, name VARCHAR(255), zus VARCHAR(255), str VARCHAR(255), ort VARCHAR(255),
-  logo VARCHAR(255), grafikh VARCHAR(10), grafikb VARCHAR(10), adrart VARCHAR(10), logoverw VARCHAR(10), mittext VARCHAR(10));
+CREATE TABLE sysadr (auto INTEGER PRIMARY KEY AUTOINCREMENT, name VARCHAR(255) COLLATE NOCASE, zus VARCHAR(255) COLLATE NOCASE, str VARCHAR(255) COLLATE NOCASE, ort VARCHAR(255) COLLATE NOCASE,
+  logo VARCHAR(255) COLLATE NOCASE, grafikh VARCHAR(10) COLLATE NOCASE, grafikb VARCHAR(10) COLLATE NOCASE, adrart VARCHAR(10) COLLATE NOCASE, logoverw VARCHAR(10) COLLATE NOCASE, mittext VARCHAR(10) COLLATE NOCASE);
 INSERT INTO sysadr (name, zus, str, ort, logo, grafikh, grafikb, adrart, logoverw, mittext) VALUES
   ('Max Mustermann', 'Einkauf', 'Bahnhofstraße 5', '80331 München', '', '', '', 'e', '', ''),
   ('Anna Schmidt', '', 'Gartenweg 12', '50667 Köln', '', '', '', 'e', '', ''),
@@ -53,5 +53,5 @@ INSERT INTO sysadr (name, zus, str, ort, logo, grafikh, grafikb, adrart, logover
   ('Erika Musterfrau', 'Buchhaltung', 'Hauptstraße 1', '10115 Berlin', 'firma.png', '15', '30', 'a', '1', '1'),
   ('Verein Sonnenschein e.V.', 'Vorstand', 'Am Markt 7', '01067 Dresden', '', '', '', 'a', '', '');
 
-CREATE TABLE sysdruinf (drucker VARCHAR(255), [Adressetikett] VARCHAR(255), [Briefumschlag] VARCHAR(255));
+CREATE TABLE sysdruinf (drucker VARCHAR(255) COLLATE NOCASE, [Adressetikett] VARCHAR(255) COLLATE NOCASE, [Briefumschlag] VARCHAR(255) COLLATE NOCASE);
 INSERT INTO sysdruinf VALUES ('PDF', 'Etikettenbogen 3 x 8 einlegen', 'Umschlag mit der Klappe nach unten einlegen');
