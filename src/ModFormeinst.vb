@@ -85,8 +85,11 @@ Module ModFormeinst
                 If l < Rest.Count Then Letzte(l) = Rest(l) Else Letzte(l) = ""
                 .ZuletztGeöffnetToolStripMenuItem.DropDownItems(l).Text = Letzte(l)
             Next
+            'erst ein anderes Formular öffnen, dann das gelöschte aus der Liste nehmen
+            For Each Name As String In .CBEtiketten.Items
+                If Name <> Formularname Then .CBEtiketten.SelectedItem = Name : Exit For
+            Next
             .CBEtiketten.Items.Remove(Formularname)
-            If .CBEtiketten.Items.Count > 0 Then .CBEtiketten.SelectedIndex = 0
         End With
     End Sub
 

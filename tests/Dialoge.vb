@@ -32,15 +32,15 @@ Public Module Dialoge
             Dim Text As String = Fenster.Text
             Dim Feld As FieldInfo = Fenster.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
             If Feld IsNot Nothing Then Text = CStr(Feld.GetValue(Fenster))
+            ' A file dialog makes thumbnails in a thread of its own; closing it meanwhile can hang.
+            If Not Fenster Is Gesehen Then Gesehen = Fenster : Seit = Date.Now
+            If Antworten.Count > 0 AndAlso Antworten.Peek.StartsWith("Datei:") And Date.Now < Seit.AddSeconds(1.5) Then Exit For
             Meldungen.Add(Text)
             If Antworten.Count = 0 Then
                 If Unerwartet Is Nothing Then Unerwartet = Text
                 Fenster.DialogResult = DialogResult.Cancel
                 Exit For
             End If
-            ' A file dialog makes thumbnails in a thread of its own; closing it meanwhile can hang.
-            If Not Fenster Is Gesehen Then Gesehen = Fenster : Seit = Date.Now
-            If Antworten.Peek.StartsWith("Datei:") And Date.Now < Seit.AddSeconds(1.5) Then Exit For
             Dim Nächste As String = Antworten.Dequeue()
             If Nächste.StartsWith("Text:") Then
                 For Each c As Control In Fenster.Controls

@@ -7,9 +7,15 @@ Public Class Jobs
         Return GetType(Szenarien).GetMethods().Where(Function(m) m.Name.StartsWith("J")).Select(Function(m) New Object() {m.Name})
     End Function
 
+    ''' <summary>Neustart_&lt;scenario&gt; runs after it in a new program process, on the data it left.</summary>
     <Theory>
     <MemberData(NameOf(Szenarienliste))>
     Public Sub Job(ByVal Szenario As String)
+        Lauf(Szenario)
+        If GetType(Szenarien).GetMethod("Neustart_" & Szenario) IsNot Nothing Then Lauf("Neustart_" & Szenario & " weiter")
+    End Sub
+
+    Private Sub Lauf(ByVal Szenario As String)
         Dim Start As New ProcessStartInfo("mono", """" & Path.Combine(Treiber.Ordner, "Etiketten.Tests.exe") & """ " & Szenario) With {
             .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
         Start.EnvironmentVariables("MONO_IOMAP") = "all"

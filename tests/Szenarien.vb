@@ -322,4 +322,218 @@ Public Module Szenarien
         Assert.Empty(Directory.GetFiles(Path.Combine(Ordner, "Logos")))
         Assert.Equal(0, Deck.LogoListBox.Items.Count)
     End Sub
+
+    Public Sub J22_Blatteinstellungen()
+        Deck.TabControl1.SelectedIndex = 1
+        Application.DoEvents()
+        Deck.CHKHintergrund.Checked = True
+        Dialoge.Dialog = Deck.ColorDialog1
+        Antwort("Farbe:LightBlue")
+        Deck.CMDBackFarbe.PerformClick()
+        Deck.UPDAnzZeile.Value = 2
+        Deck.UPDAnzSpalte.Value = 5
+        Deck.updHöhe.Value = 50
+        Deck.UPDBreite.Value = 90
+        Deck.updzwSpalt.Value = 5
+        Deck.updzwZeil.Value = 3
+        Deck.updrdOben.Value = 10
+        Assert.Equal(10, Deck.PanelVerw.Controls.Count)
+        Assert.Equal(New Size(90, 50), Deck.PanelVerw.Controls(1).Size)
+        Assert.Equal(Deck.PanelVerw.Controls(0).Left + 95, Deck.PanelVerw.Controls(1).Left)
+        Assert.Equal(Color.LightBlue.ToArgb, Deck.PanelVerw.Controls(9).BackColor.ToArgb)
+        Deck.optQuer.Checked = True
+        Deck.RBRechtsbündig.Checked = True
+        Deck.RTBDruInf.Text = "Bogen 2 x 5"
+        Deck.CMDFormularspeichern.PerformClick()
+        Assert.Equal("2|5|10|50|90|0|2|LightBlue", Wert("select inzei || '|' || inspa || '|' || aufklanz || '|' || höhe || '|' || breite || '|' || hoch || '|' || lire || '|' || backcolor from sysetik where etik = 'Adressetikett'"))
+        Assert.Equal("Bogen 2 x 5", Wert("select Adressetikett from sysdruinf where drucker = 'PDF'"))
+    End Sub
+
+    Public Sub Neustart_J22_Blatteinstellungen()
+        Assert.Equal(50D, Deck.updHöhe.Value)
+        Assert.Equal(90D, Deck.UPDBreite.Value)
+        Assert.Equal(10, Deck.GBButtons.Controls.Count)
+        Assert.True(Deck.optQuer.Checked)
+        Assert.True(Deck.RBRechtsbündig.Checked)
+        Assert.Equal(3D, Deck.updzwZeil.Value)
+        Assert.Equal("Bogen 2 x 5", Deck.RTBDruInf.Text)
+    End Sub
+
+    Public Sub J24_NeuesFormular()
+        Deck.TabControl1.SelectedIndex = 1
+        Application.DoEvents()
+        Antwort("Abbrechen")
+        Deck.ToolStripButtonneuForm.PerformClick()
+        Antwort("Text:" & New String("x"c, 30), "OK")
+        Deck.NeuesFormularToolStripMenuItem.PerformClick()
+        Assert.Contains("Name ist länger als 25 Zeichen!", Meldungen)
+        Antwort("Text:Briefumschlag", "OK")
+        Deck.ToolStripButtonneuForm.PerformClick()
+        Assert.Contains("Der Name 'Briefumschlag' ist schon vergeben!", Meldungen)
+        Assert.Equal(2, Anzahl("sysetik"))
+        Antwort("Text:Test_Etikett")
+        Deck.ToolStripButtonneuForm.PerformClick()
+        Assert.Equal("Test_Etikett", aktAufkl)
+        Assert.Equal(3, Deck.CBEtiketten.Items.Count)
+        Assert.Equal(0, Anzahl("Test_Etikett"))
+        Assert.Equal(0, Deck.pbBack.Controls.Count)
+        Deck.UPDAnzZeile.Value = 2
+        Deck.UPDAnzSpalte.Value = 5
+        Deck.UPDBreite.Value = 90
+        Deck.updHöhe.Value = 50
+        Deck.CMDFormularspeichern.PerformClick()
+        Assert.Equal("10", Wert("select aufklanz from sysetik where etik = 'Test_Etikett'"))
+        Deck.tbText.PerformClick()
+        Assert.Equal(1, Anzahl("Test_Etikett"))
+    End Sub
+
+    Public Sub Neustart_J24_NeuesFormular()
+        Deck.CBEtiketten.SelectedItem = "Test_Etikett"
+        Assert.Equal(10, Deck.GBButtons.Controls.Count)
+        Assert.Equal(CInt(90 / 0.264583333333334), Deck.pbBack.Width)
+        Assert.NotNull(Feld("Text"))
+        Antwort("Nein")
+        Deck.AusgewähltesFormularLöschenToolStripMenuItem.PerformClick()
+        Assert.Equal(3, Anzahl("sysetik"))
+        Antwort("Ja")
+        Deck.ToolStripButtonFormlösch.PerformClick()
+        Assert.Equal(2, Anzahl("sysetik"))
+        Assert.Equal("", Wert("select name from sqlite_master where name = 'Test_Etikett'"))
+        Assert.DoesNotContain("Test_Etikett", Deck.CBEtiketten.Items.Cast(Of String))
+        Assert.DoesNotContain("Test_Etikett", Letzte)
+        Assert.NotEqual("Test_Etikett", aktAufkl)
+        Assert.Throws(Of Mono.Data.Sqlite.SqliteException)(Function() Wert("select Test_Etikett from sysdruinf"))
+    End Sub
+
+    Public Sub J24_AlsNeuesFormular()
+        Deck.TabControl1.SelectedIndex = 1
+        Application.DoEvents()
+        Antwort("Text:Kopie_mit", "Ja", "OK")
+        Deck.AlsNeuesFormularSpeichernToolStripMenuItem.PerformClick()
+        Assert.Equal(11, Anzahl("Kopie_mit"))
+        Assert.Equal("Etikettenbogen 3 x 8 einlegen", Wert("select Kopie_mit from sysdruinf where drucker = 'PDF'"))
+        Assert.Equal("Kopie_mit", aktAufkl)
+        Assert.Equal("Max Mustermann", Feld("EmpfName").Text)
+        Deck.tbText.PerformClick()
+        Assert.Equal(12, Anzahl("Kopie_mit"))
+        Antwort("Text:Kopie_ohne", "Nein", "OK")
+        Deck.ToolStripButtonAlsNeuform.PerformClick()
+        Assert.Equal(0, Anzahl("Kopie_ohne"))
+        Assert.Equal(4, Deck.CBEtiketten.Items.Count)
+        Dim Zeile As DataGridViewRow = Deck.DgvFormulare.Rows.Cast(Of DataGridViewRow).First(Function(z) z.Cells(1).Value.ToString = "Kopie_ohne")
+        Deck.updzwZeil.Value = 4
+        Deck.CMDFormularspeichern.PerformClick()
+        Assert.Equal("4", Zeile.Cells(11).Value.ToString)
+    End Sub
+
+    Public Sub J25_Formularverwaltung()
+        Deck.tbFormverw.PerformClick()
+        Assert.Same(Deck.Formularverwaltung, Deck.TabControl1.SelectedTab)
+    End Sub
+
+    Private ReadOnly Property Quelle As FrmQuelle
+        Get
+            Return Global.Etiketten.My.MyProject.Forms.FrmQuelle
+        End Get
+    End Property
+
+    Private ReadOnly Adressen As String()() = {
+        New String() {"Anna Adler", "Amselweg 1", "11111 Aachen"},
+        New String() {"Bernd Bauer", "Birkenweg 2", "22222 Bonn"},
+        New String() {"Clara Christ", "Dorfstraße 3", "33333 Celle"},
+        New String() {"Dora Dietz", "Eichenweg 4", "44444 Dessau"},
+        New String() {"Emil Engel", "Feldweg 5", "55555 Essen"}}
+
+    ''' <summary>Serie > Quelle auswählen > Exceltabelle: eine Mappe mit den fünf Adressen und einem leeren Blatt.</summary>
+    Private Sub ExcelQuelle()
+        Dim Datei As String = Path.Combine(Path.GetTempPath, "serie_" & Process.GetCurrentProcess.Id & ".xlsx")
+        Mappe.Schreiben(Datei, New Dictionary(Of String, String()()) From {{"Adressen", Adressen}, {"Leer", New String()() {}}})
+        Dialoge.Dialog = Deck.OpenFileDialog1
+        Antwort("Datei:" & Datei)
+        Deck.ExceltabelleToolStripMenuItem.PerformClick()
+    End Sub
+
+    Public Sub J18_ExcelSerie()
+        ExcelQuelle()
+        Assert.True(Quelle.Visible)
+        Assert.Equal({"Adressen", "Leer"}, Quelle.lstTab.Items.Cast(Of String))
+        ' Abbrechen im Fortschrittsfenster: die Zeilen bis dahin bleiben
+        Auslösen(Global.Etiketten.My.MyProject.Forms.FrmProgress.CMDAbbruch, "Click", EventArgs.Empty)
+        Quelle.lstTab.SelectedItem = "Adressen"
+        Assert.Equal(1, Quelle.Dgv1.Rows.Count)
+        Assert.Equal("Anna Adler", Quelle.Dgv1.Item(2, 0).Value)
+        Assert.False(Abbruch)
+        Assert.False(FormIsLoaded("FrmProgress"))
+        Antwort("OK")
+        Quelle.lstTab.SelectedItem = "Leer"
+        Assert.Contains("Die Tabelle 'Leer' ist leer!", Meldungen)
+        Assert.False(FormIsLoaded("FrmQuelle"))
+    End Sub
+
+    Public Sub J19_AccessSerie()
+        Dim Datei As String = Path.Combine(Path.GetTempPath, "kunden_" & Process.GetCurrentProcess.Id & ".accdb")
+        If File.Exists(Datei) Then File.Delete(Datei)
+        Using Verbindung As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & Datei & ";Version=3")
+            Verbindung.Open()
+            Using Befehl As New Mono.Data.Sqlite.SqliteCommand("create table Kunden (Name text, Strasse text, Ort text); insert into Kunden values ('Kurt Kunde', 'Kirchweg 9', '99999 Kassel'), ('Lena Lang', 'Lindenweg 8', '88888 Lübeck');", Verbindung)
+                Befehl.ExecuteNonQuery()
+            End Using
+        End Using
+        Dialoge.Dialog = Deck.OpenFileDialog1
+        Antwort("Datei:" & Datei)
+        Deck.AccessDatenbankToolStripMenuItem.PerformClick()
+        Assert.Contains("Kunden", Quelle.lstTab.Items.Cast(Of String))
+        Quelle.lstTab.SelectedItem = "Kunden"
+        Assert.Equal(2, Quelle.Dgv1.Rows.Count)
+        Assert.Equal("Lindenweg 8", Quelle.Dgv1.Item(3, 1).Value)
+        Quelle.Dgv1.CurrentCell = Quelle.Dgv1.Item(2, 0)
+        Quelle.cmdName.PerformClick()
+        Quelle.Dgv1.CurrentCell = Quelle.Dgv1.Item(4, 0)
+        Quelle.cmdOrt.PerformClick()
+        Quelle.CMDWeiter.PerformClick()
+        Assert.Equal("Kurt Kunde", Feld("EmpfName").Text)
+        Assert.Equal("99999 Kassel", Feld("EmpfOrt").Text)
+        Assert.Equal(2, Deck.HScrollBarSerie.Maximum)
+    End Sub
+
+    Public Sub J20_SerieWählen()
+        ExcelQuelle()
+        Quelle.lstTab.SelectedItem = "Adressen"
+        Assert.Equal(5, Quelle.Dgv1.Rows.Count)
+        Assert.Equal("55555 Essen", Quelle.Dgv1.Item(4, 4).Value)
+        Assert.True(Quelle.Dgv1.Rows.Cast(Of DataGridViewRow).All(Function(z) z.Cells(1).Value.ToString = "X"))
+        Assert.Equal("5 Datensätze - 5 ausgewählt", Quelle.lblAnz.Text)
+        Quelle.Dgv1.CurrentCell = Quelle.Dgv1.Item(1, 0)
+        Auslösen(Quelle.Dgv1, "Click", EventArgs.Empty)
+        Assert.Equal("5 Datensätze - 4 ausgewählt", Quelle.lblAnz.Text)
+        Quelle.cmdKeine.PerformClick()
+        Assert.Equal(0, ausgewählt)
+        Quelle.cmdAlle.PerformClick()
+        Assert.Equal(5, ausgewählt)
+        Antwort("OK")
+        Quelle.tbVon.Text = "x"
+        Assert.Contains("Falsches Format in 'von'", Meldungen)
+        Quelle.tbVon.Text = "2"
+        Quelle.tbBis.Text = "4"
+        Quelle.cmdZeileintr.PerformClick()
+        Assert.Equal("5 Datensätze - 3 ausgewählt", Quelle.lblAnz.Text)
+        Assert.Equal("", Quelle.Dgv1.Item(1, 0).Value)
+        Assert.True(Quelle.cmdName.Enabled)
+        Quelle.Dgv1.CurrentCell = Quelle.Dgv1.Item(2, 0)
+        Quelle.cmdName.PerformClick()
+        Quelle.Dgv1.CurrentCell = Quelle.Dgv1.Item(3, 0)
+        Quelle.cmdStr.PerformClick()
+        Quelle.Dgv1.CurrentCell = Quelle.Dgv1.Item(4, 0)
+        Quelle.cmdOrt.PerformClick()
+        Quelle.CMDWeiter.PerformClick()
+        Assert.True(Deck.PanelSerie.Visible)
+        Assert.Equal(Color.Red, Deck.PanelEtikett.BackColor)
+        Assert.Equal(3, Deck.HScrollBarSerie.Maximum)
+        Assert.Equal("Bernd Bauer", Feld("EmpfName").Text)
+        Assert.Equal("Birkenweg 2", Feld("EmpfStr").Text)
+        Deck.HScrollBarSerie.Value = 3
+        Auslösen(Deck.HScrollBarSerie, "Scroll", New ScrollEventArgs(ScrollEventType.ThumbPosition, 3))
+        Assert.Equal("Dora Dietz", Feld("EmpfName").Text)
+        Assert.Equal("44444 Dessau", Feld("EmpfOrt").Text)
+    End Sub
 End Module

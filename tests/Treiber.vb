@@ -4,7 +4,8 @@ Imports Mono.Data.Sqlite
 
 ''' <summary>
 ''' Runs one scenario inside the program as its user runs it: this exe lies in a \Debug\ folder,
-''' so FrmDeck_Load takes that folder as the program folder, which gets fresh sample data first.
+''' so FrmDeck_Load takes that folder as the program folder, which gets fresh sample data first
+''' (not with a second argument: then the program restarts on the data the first run left).
 ''' The scenario runs once the main window is shown; Nachher_&lt;scenario&gt;, if there is one,
 ''' runs after the window has closed. Prints BESTANDEN or the failure, exit code 0 or 1.
 ''' </summary>
@@ -13,7 +14,7 @@ Public Module Treiber
     Private Fehlschlag As Exception
 
     Public Function Main(ByVal Argumente() As String) As Integer
-        Beispieldaten()
+        If Argumente.Length = 1 Then Beispieldaten()
         Dim Szenario As MethodInfo = GetType(Szenarien).GetMethod(Argumente(0))
         Dim Hauptfenster As Form = Global.Etiketten.My.MyProject.Forms.FrmDeck
         AddHandler Hauptfenster.Shown, Sub()
