@@ -454,6 +454,7 @@ Partial Public Class FrmDeck
         PrintDialog1.AllowSomePages = True
         If PrintDialog1.ShowDialog = DialogResult.OK Then
             PrintDocument1.PrinterSettings = PrintDialog1.PrinterSettings
+            PrintDocument1.PrintController = New StandardPrintController
             PrintDocument1.Print()
         End If
     End Sub

@@ -479,7 +479,7 @@ Partial Public Class FrmDeck
         TBarZoom.Visible = False
         GbWerkzeug.Visible = False
         ' Runs for both checked and unchecked states, after the tool panels are hidden.
-        FeldeigenschaftenSpeichern()
+        If AktControl IsNot Nothing Then FeldeigenschaftenSpeichern()
     End Sub
 
     ''' <summary>

@@ -9,6 +9,7 @@ Public Class FrmDruck
     Private Art As String 'einzel, serie oder raster
     Private Plätze As New List(Of Integer) 'Etikettenplätze auf einem Blatt
     Private Seite, Seiten, Adresse As Integer
+    Private Const Zoll As Single = 100 / 25.4F 'Druckeinheit (1/100 Zoll) je mm
 
     Private Sub FrmDruck_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         If Raster Then
@@ -69,6 +70,8 @@ Public Class FrmDruck
     Private Sub CMDDrucken_Click(sender As Object, e As EventArgs) Handles CMDDrucken.Click
         Try
             Einrichten()
+            'Monos Vorschau lässt ihren PrintController am Dokument zurück
+            PrintDocument1.PrintController = New StandardPrintController
             PrintDocument1.Print()
             Me.Close()
         Catch ex As Exception
@@ -131,15 +134,14 @@ Public Class FrmDruck
     End Sub
 
     Private Sub PrintDocument1_PrintPage(sender As Object, e As PrintPageEventArgs) Handles PrintDocument1.PrintPage
-        e.Graphics.PageUnit = GraphicsUnit.Millimeter
         For Each p As Integer In Plätze
             'Platz auf dem Blatt in mm, abzüglich des nicht bedruckbaren Randes
             Dim x As Single = CSng(aktRdlinks) + (p Mod CInt(aktinZei)) * (CSng(aktBreite) + CSng(aktzwSpalt)) - aktDruckRandH
             Dim y As Single = CSng(aktRdoben) + (p \ CInt(aktinZei)) * (CSng(aktHöhe) + CSng(aktzwZeil)) - aktDruckRandV
             Select Case Art
                 Case "raster"
-                    Using Stift As New Pen(Color.Black, 0.2F)
-                        e.Graphics.DrawRectangle(Stift, x, y, CSng(aktBreite), CSng(aktHöhe))
+                    Using Stift As New Pen(Color.Black, 0.2F * Zoll)
+                        e.Graphics.DrawRectangle(Stift, x * Zoll, y * Zoll, CSng(aktBreite) * Zoll, CSng(aktHöhe) * Zoll)
                     End Using
                     If mitFelder Then EtikettZeichnen(e.Graphics, x, y, -1)
                 Case "serie"
@@ -156,36 +158,45 @@ Public Class FrmDruck
 
     ''' <summary>
     ''' Zeichnet die Felder des Etiketts wie auf dem Bildschirm, von Pixeln beim Zoom zurück in mm;
-    ''' in der Serie stehen die Empfängerfelder auf der Adresse Nr. Adresse.
+    ''' in der Serie stehen die Empfängerfelder auf der Adresse Nr. Adresse. Das Etikett entsteht
+    ''' als Bild mit 300 dpi, das an seinen Platz gedruckt wird (libgdiplus setzt Text direkt auf
+    ''' dem Drucker an falsche Stellen).
     ''' </summary>
     Private Sub EtikettZeichnen(ByVal g As Graphics, ByVal x As Single, ByVal y As Single, ByVal Adresse As Integer)
         Dim mm As Single = CSng(0.264583333333334 / Zoom)
-        For Each c As Control In FrmDeck.pbBack.Controls
-            If c.Tag Is Nothing OrElse c.Tag.ToString.Split("*"c).Length < 4 OrElse c.Tag.ToString.Split("*"c)(3) = "1" Then Continue For
-            Dim Feld As New RectangleF(x + c.Left * mm, y + c.Top * mm, c.Width * mm, c.Height * mm)
-            If TypeOf c Is TextBox Then
-                Dim Feldtext As String = c.Text
-                If Adresse >= 0 Then
-                    If c Is SerieNam Then Feldtext = AdrNam(Adresse)
-                    If c Is SerieZus Then Feldtext = AdrZus(Adresse)
-                    If c Is SerieStr Then Feldtext = AdrStr(Adresse)
-                    If c Is SerieOrt Then Feldtext = AdrOrt(Adresse)
-                End If
-                Using Schrift As New Font(c.Font.FontFamily, c.Font.Size / CSng(If(aktZoom = "", 1, aktZoom)), c.Font.Style),
-                      Pinsel As New SolidBrush(c.ForeColor), Format As New StringFormat
-                    Select Case CType(c, TextBox).TextAlign
-                        Case HorizontalAlignment.Center : Format.Alignment = StringAlignment.Center
-                        Case HorizontalAlignment.Right : Format.Alignment = StringAlignment.Far
-                    End Select
-                    g.DrawString(Feldtext, Schrift, Pinsel, Feld, Format)
-                End Using
-            ElseIf TypeOf c Is PictureBox Then
-                If CType(c, PictureBox).Image IsNot Nothing Then g.DrawImage(CType(c, PictureBox).Image, Feld)
-            ElseIf TypeOf c Is Label Then
-                Using Pinsel As New SolidBrush(c.BackColor)
-                    g.FillRectangle(Pinsel, Feld)
-                End Using
-            End If
-        Next
+        Dim px As Single = 300 / 25.4F 'Bildpunkte je mm
+        Using Etikett As New Bitmap(CInt(CSng(aktBreite) * px), CInt(CSng(aktHöhe) * px))
+            Etikett.SetResolution(300, 300)
+            Using b As Graphics = Graphics.FromImage(Etikett)
+                For Each c As Control In FrmDeck.pbBack.Controls
+                    If c.Tag Is Nothing OrElse c.Tag.ToString.Split("*"c).Length < 4 OrElse c.Tag.ToString.Split("*"c)(3) = "1" Then Continue For
+                    Dim Feld As New RectangleF(c.Left * mm * px, c.Top * mm * px, c.Width * mm * px, c.Height * mm * px)
+                    If TypeOf c Is TextBox Then
+                        Dim Feldtext As String = c.Text
+                        If Adresse >= 0 Then
+                            If c Is SerieNam Then Feldtext = AdrNam(Adresse)
+                            If c Is SerieZus Then Feldtext = AdrZus(Adresse)
+                            If c Is SerieStr Then Feldtext = AdrStr(Adresse)
+                            If c Is SerieOrt Then Feldtext = AdrOrt(Adresse)
+                        End If
+                        Using Schrift As New Font(c.Font.FontFamily, c.Font.Size / CSng(If(aktZoom = "", 1, aktZoom)) * 300 / 72, c.Font.Style, GraphicsUnit.Pixel),
+                              Pinsel As New SolidBrush(c.ForeColor), Format As New StringFormat
+                            Select Case CType(c, TextBox).TextAlign
+                                Case HorizontalAlignment.Center : Format.Alignment = StringAlignment.Center
+                                Case HorizontalAlignment.Right : Format.Alignment = StringAlignment.Far
+                            End Select
+                            b.DrawString(Feldtext, Schrift, Pinsel, Feld, Format)
+                        End Using
+                    ElseIf TypeOf c Is PictureBox Then
+                        If CType(c, PictureBox).Image IsNot Nothing Then b.DrawImage(CType(c, PictureBox).Image, Feld)
+                    ElseIf TypeOf c Is Label Then
+                        Using Pinsel As New SolidBrush(c.BackColor)
+                            b.FillRectangle(Pinsel, Feld)
+                        End Using
+                    End If
+                Next
+            End Using
+            g.DrawImage(Etikett, x * Zoll, y * Zoll, CSng(aktBreite) * Zoll, CSng(aktHöhe) * Zoll)
+        End Using
     End Sub
 End Class

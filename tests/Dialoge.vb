@@ -34,7 +34,8 @@ Public Module Dialoge
             If Feld IsNot Nothing Then Text = CStr(Feld.GetValue(Fenster))
             ' A file dialog makes thumbnails in a thread of its own; closing it meanwhile can hang.
             If Not Fenster Is Gesehen Then Gesehen = Fenster : Seit = Date.Now
-            If Antworten.Count > 0 AndAlso Antworten.Peek.StartsWith("Datei:") And Date.Now < Seit.AddSeconds(1.5) Then Exit For
+            ' A print preview shows its pages only after a moment.
+            If Antworten.Count > 0 AndAlso (Antworten.Peek.StartsWith("Datei:") Or TypeOf Fenster Is PrintPreviewDialog) And Date.Now < Seit.AddSeconds(1.5) Then Exit For
             Meldungen.Add(Text)
             If Antworten.Count = 0 Then
                 If Unerwartet Is Nothing Then Unerwartet = Text

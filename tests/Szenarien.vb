@@ -536,4 +536,188 @@ Public Module Szenarien
         Assert.Equal("Dora Dietz", Feld("EmpfName").Text)
         Assert.Equal("44444 Dessau", Feld("EmpfOrt").Text)
     End Sub
+
+    Private ReadOnly Property Druck As FrmDruck
+        Get
+            Return Global.Etiketten.My.MyProject.Forms.FrmDruck
+        End Get
+    End Property
+
+    Private Seiten As Integer
+
+    ''' <summary>Zählt die Seiten, die FrmDruck zuletzt gedruckt oder in der Vorschau gezeigt hat.</summary>
+    Private Sub SeitenZählen()
+        AddHandler Druck.PrintDocument1.BeginPrint, Sub(s, a) Seiten = 0
+        AddHandler Druck.PrintDocument1.PrintPage, Sub(s, a) Seiten += 1
+    End Sub
+
+    ''' <summary>Das PDF, das der PDF-Drucker seit dem Start dieses Szenarios geschrieben hat, fertig geschrieben.</summary>
+    Private Function NeuesPdf() As String
+        Dim PdfOrdner As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
+        For Warten As Integer = 1 To 150
+            If Directory.Exists(PdfOrdner) Then
+                For Each Datei As String In Directory.GetFiles(PdfOrdner, "*.pdf")
+                    If File.GetLastWriteTime(Datei) > Process.GetCurrentProcess.StartTime AndAlso File.ReadAllText(Datei).TrimEnd.EndsWith("%%EOF") Then Return Datei
+                Next
+            End If
+            Threading.Thread.Sleep(200)
+        Next
+        Throw New Exception("kein PDF in " & PdfOrdner)
+    End Function
+
+    ''' <summary>Ob auf der Seite des PDFs im Feld (mm) etwas gedruckt ist.</summary>
+    Private Function Bedruckt(ByVal Pdf As String, ByVal Seite As Integer, ByVal x As Single, ByVal y As Single, ByVal Breite As Single, ByVal Höhe As Single) As Boolean
+        Dim Bild As String = Path.Combine(Path.GetTempPath, "seite_" & Process.GetCurrentProcess.Id)
+        Process.Start(New ProcessStartInfo("pdftoppm", "-r 50 -png -singlefile -f " & Seite & " -l " & Seite & " """ & Pdf & """ """ & Bild & """") With {.UseShellExecute = False}).WaitForExit()
+        Using Seitenbild As New Bitmap(Bild & ".png")
+            Dim Punkt As Single = 50 / 25.4F
+            For px As Integer = CInt(x * Punkt) To CInt((x + Breite) * Punkt) - 1
+                For py As Integer = CInt(y * Punkt) To CInt((y + Höhe) * Punkt) - 1
+                    If Seitenbild.GetPixel(px, py).GetBrightness < 0.5 Then Return True
+                Next
+            Next
+        End Using
+        Return False
+    End Function
+
+    Public Sub J14_Positionen()
+        Assert.False(Deck.CMDDruck.Enabled)
+        BtnArray(0).PerformClick()
+        BtnArray(4).PerformClick()
+        BtnArray(23).PerformClick()
+        Assert.True(Deck.CMDDruck.Enabled And Deck.CMDansehen.Enabled)
+        Assert.Equal({0, 4, 23}, Enumerable.Range(0, 24).Where(Function(p) BtnChecked(p)))
+        BtnArray(4).PerformClick()
+        Assert.False(BtnChecked(4))
+        Deck.chkAlles.Checked = True
+        Assert.True(Enumerable.Range(0, 24).All(Function(p) BtnChecked(p)))
+        Deck.chkAlles.Checked = False
+        Assert.False(Deck.CMDDruck.Enabled)
+    End Sub
+
+    Public Sub J15_Drucken()
+        aktDrucker = "Gibt es nicht"
+        BtnArray(0).PerformClick()
+        Antwort("OK")
+        Deck.CMDDruck.PerformClick()
+        Assert.Equal({"Der Drucker 'Gibt es nicht' existiert nicht! Bitte korrigieren."}, Meldungen)
+        aktDrucker = "PDF"
+        BtnArray(4).PerformClick()
+        BtnArray(23).PerformClick()
+        Feld("EmpfName").Text = "Nina Neu"
+        Antwort("Ja")
+        Deck.CMDDruck.PerformClick()
+        Assert.Equal(1, Anzahl("sysadr", "name = 'Nina Neu' and adrart = 'e'"))
+        Assert.True(Druck.Visible)
+        Assert.Equal("Etikettenbogen 3 x 8 einlegen", Druck.RTBDruinf.Text)
+        Druck.RTBDruinf.Text = "Bogen oben einlegen"
+        Druck.cmdDruinfSpeich.PerformClick()
+        Assert.Equal("Bogen oben einlegen", Wert("select Adressetikett from sysdruinf where drucker = 'PDF'"))
+        Assert.Equal(Color.Gold, Druck.cmdDruinfSpeich.BackColor)
+        SeitenZählen()
+        Druck.UPDAnzahl.Value = 2
+        Druck.CMDDrucken.PerformClick()
+        Assert.Equal(2, Seiten)
+        Dim Pdf As String = NeuesPdf()
+        ' Plätze 1, 5 und 24 (Spalte 1 Zeile 1, Spalte 2 Zeile 2, Spalte 3 Zeile 8), 70 x 37 mm
+        Assert.True(Bedruckt(Pdf, 2, 2, 16, 40, 5))
+        Assert.True(Bedruckt(Pdf, 2, 72, 53, 40, 5))
+        Assert.True(Bedruckt(Pdf, 2, 142, 275, 40, 5))
+        Assert.False(Bedruckt(Pdf, 2, 72, 2, 60, 30))
+        ' ein Umschlag: ein Etikett, quer
+        Deck.CBEtiketten.SelectedItem = "Briefumschlag"
+        Deck.CMDDruck.PerformClick()
+        Dim Umschlag As FrmDruck = Druck
+        SeitenZählen()
+        Umschlag.CMDDrucken.PerformClick()
+        Assert.Equal(1, Seiten)
+        Assert.True(Umschlag.PrintDocument1.DefaultPageSettings.Landscape)
+        Assert.Equal("Envelope DL", Umschlag.PrintDocument1.DefaultPageSettings.PaperSize.PaperName)
+    End Sub
+
+    Public Sub J16_Vorschau()
+        BtnArray(1).PerformClick()
+        Antwort("Abbrechen")
+        SeitenZählen()
+        Deck.CMDansehen.PerformClick()
+        Assert.Equal(1, Seiten)
+    End Sub
+
+    Public Sub J17_Raster()
+        Deck.NurFormulareToolStripMenuItem.PerformClick()
+        SeitenZählen()
+        Druck.CMDDrucken.PerformClick()
+        Assert.Equal(1, Seiten)
+        Dim Pdf As String = NeuesPdf()
+        Assert.True(Bedruckt(Pdf, 1, 139, 258, 2, 2))
+        Assert.False(Bedruckt(Pdf, 1, 2, 16, 40, 5))
+        Assert.False(Raster)
+        Deck.FormulareUndFelderToolStripMenuItem.PerformClick()
+        Assert.True(Raster And mitFelder)
+        Antwort("Abbrechen")
+        Druck.CMDAbbrechen.PerformClick()
+        Assert.False(FormIsLoaded("FrmDruck"))
+    End Sub
+
+    Public Sub J21_SerieDrucken()
+        ExcelQuelle()
+        Quelle.lstTab.SelectedItem = "Adressen"
+        Quelle.Dgv1.CurrentCell = Quelle.Dgv1.Item(2, 0)
+        Quelle.cmdName.PerformClick()
+        Quelle.CMDWeiter.PerformClick()
+        Antwort("Abbrechen")
+        SeitenZählen()
+        Deck.SerieDruckvorschauToolStripMenuItem.PerformClick()
+        Assert.Equal(1, Seiten)
+        Deck.CMDDruck.PerformClick()
+        Assert.False(Druck.UPDAnzahl.Enabled)
+        SeitenZählen()
+        Druck.CMDDrucken.PerformClick()
+        Dim Pdf As String = NeuesPdf()
+        ' fünf Adressen auf den Plätzen 1 bis 5, der sechste bleibt leer
+        Assert.True(Bedruckt(Pdf, 1, 72, 53, 40, 5))
+        Assert.False(Bedruckt(Pdf, 1, 142, 37, 60, 30))
+        ' ein Etikett aus der Serie
+        Antwort("Nein")
+        Deck.CMDEinzDruck.PerformClick()
+        Assert.True(Druck.UPDAnzahl.Enabled)
+        Druck.CMDAbbrechen.PerformClick()
+        Deck.SerieAbbrechenToolStripMenuItem.PerformClick()
+        Assert.False(Deck.PanelSerie.Visible)
+        Assert.False(ExcSerie)
+    End Sub
+
+    Public Sub J23_Drucker()
+        Deck.TabControl1.SelectedIndex = 1
+        Application.DoEvents()
+        Deck.DGVDrucker.CurrentCell = Deck.DGVDrucker.Item(0, 0)
+        Auslösen(Deck.DGVDrucker, "CellClick", New DataGridViewCellEventArgs(0, 0))
+        Assert.Contains("A4", Deck.CBPapierformat.Items.Cast(Of String))
+        Assert.Equal("A4", Deck.CBPapierformat.SelectedItem)
+        Assert.Equal("Custom", Deck.CBDruckqualität.SelectedItem)
+        Assert.Equal("0", Deck.LBLDRandH.Text)
+        Assert.Equal("Etikettenbogen 3 x 8 einlegen", Deck.RTBDruInf.Text)
+        Deck.CMDKopier.PerformClick()
+        Deck.RTBDruInf.Text = ""
+        Deck.CMDEinfügen.PerformClick()
+        Assert.Equal("Etikettenbogen 3 x 8 einlegen", Deck.RTBDruInf.Text)
+        Deck.CBPapierformat.SelectedItem = "A5"
+        Assert.Equal("A5", aktPapiergröße)
+    End Sub
+
+    Public Sub J32_Adressliste()
+        Deck.TabControl1.SelectedIndex = 2
+        Application.DoEvents()
+        Deck.RBEmpfänger.Checked = True
+        Dim Läufe As Integer = 0
+        AddHandler Deck.PrintDocument1.BeginPrint, Sub(s, a) Läufe += 1
+        Antwort("Abbrechen")
+        Deck.DruckvorschauToolStripMenuItem.PerformClick()
+        Assert.True(Läufe > 0)
+        Läufe = 0
+        Antwort("OK")
+        Deck.AdressenAusdruckenToolStripMenuItem.PerformClick()
+        Assert.Equal(1, Läufe)
+        Assert.True(Bedruckt(NeuesPdf(), 1, 0, 0, 200, 40))
+    End Sub
 End Module
