@@ -46,6 +46,29 @@ Public Module Szenarien
         Assert.Empty(Dialoge.Meldungen)
     End Sub
 
+    ''' <summary>Eine ältere Datenbank ohne die Spalte lire: der Start legt sie an.</summary>
+    Public Sub J01_StartOhneLire()
+    End Sub
+
+    Public Sub Nachher_J01_StartOhneLire()
+        Ausführen("alter table sysetik drop column lire")
+    End Sub
+
+    Public Sub Neustart_J01_StartOhneLire()
+        Assert.Equal("1", Wert("select count(*) from pragma_table_info('sysetik') where name = 'lire'"))
+        Assert.Equal(24, Deck.GBButtons.Controls.Count)
+        Assert.Empty(Meldungen)
+    End Sub
+
+    Public Sub J02_Beenden()
+        Deck.Width = 1111
+        Deck.BeendenToolStripMenuItem.PerformClick()
+    End Sub
+
+    Public Sub Neustart_J02_Beenden()
+        Assert.Equal("1300", Wert("select breite from sysnutzer where ID = 1"))
+    End Sub
+
     Public Sub J02_Schließen()
         Deck.Width = 1200
         Deck.Height = 800
@@ -93,6 +116,10 @@ Public Module Szenarien
         Assert.Equal(Wert("select max([index]) from Adressetikett"), Neu.Tag.ToString.Split("*"c)(0))
     End Sub
 
+    Public Sub Neustart_J05_Textfeld()
+        Assert.Equal(2, Deck.pbBack.Controls.Cast(Of Control).Count(Function(c) c.Name = "Text"))
+    End Sub
+
     Public Sub J06_Grafik()
         Dim Datei As String = Path.Combine(Path.GetTempPath, "neu_" & Process.GetCurrentProcess.Id & ".png")
         File.Copy(Path.Combine(Ordner, "pics", "muster.png"), Datei, True)
@@ -120,6 +147,12 @@ Public Module Szenarien
         Deck.Cmdlösch.PerformClick()
         Assert.Equal(0, Anzahl("Adressetikett", "name like 'Empf%'"))
         Assert.True(Deck.Empfblock.Enabled)
+        ' ohne Empfängerblock gibt es keine Empfänger zu wählen
+        Deck.TabControl1.SelectedIndex = 2
+        Antwort("OK")
+        Deck.RBEmpfänger.Checked = True
+        Assert.Contains("Kein Empfängerblock angelegt!", Meldungen)
+        Deck.TabControl1.SelectedIndex = 0
         Deck.Empfblock.PerformClick()
         Assert.False(Deck.Empfblock.Enabled)
         Assert.Equal(4, Anzahl("Adressetikett", "name in ('EmpfName', 'EmpfZusatz', 'EmpfStr', 'EmpfOrt')"))
@@ -174,17 +207,40 @@ Public Module Szenarien
         Assert.Equal("1", Wert("select ausblend from Adressetikett where name = 'Text'"))
         Deck.CMDeinblend.PerformClick()
         Assert.Equal("0", Wert("select ausblend from Adressetikett where name = 'Text'"))
+        ' die Linie auf die Breite des Etiketts, das Bild proportional und neu
+        Maus(Feld("Linie--"), "MouseDown", MouseButtons.Right, 2, 1)
+        Deck.CmdanglW.PerformClick()
+        Assert.Equal(Deck.pbBack.Width, Feld("Linie--").Width, 2)
+        Maus(Feld("Bild (muster.png)"), "MouseDown", MouseButtons.Right, 2, 2)
+        Assert.True(Deck.ChkProp.Checked)
+        Deck.NuUpdBreite.Value = 24
+        Assert.Equal(24D, Deck.NuUpdHöhe.Value)
+        Dim Datei As String = Path.Combine(Path.GetTempPath, "bild_" & Process.GetCurrentProcess.Id & ".png")
+        File.Copy(Path.Combine(Ordner, "Logos", "firma.png"), Datei, True)
+        Dialoge.Dialog = Deck.OpenFileDialog1
+        Antwort("Datei:" & Datei)
+        Deck.CMDNeuBild.PerformClick()
+        Assert.Equal(Path.GetFileName(Datei), Wert("select grafik from Adressetikett where art = 'bild'"))
+        Assert.Equal("Bild (" & Path.GetFileName(Datei) & ")", Wert("select name from Adressetikett where art = 'bild'"))
+        Maus(Feld("EmpfOrt"), "MouseDown", MouseButtons.Right, 2, 2)
         Antwort("Nein")
         Deck.Cmdlösch.PerformClick()
-        Assert.Equal(1, Anzahl("Adressetikett", "name = 'Text'"))
-        Antwort("Ja")
-        Deck.Cmdlösch.PerformClick()
-        Assert.Equal(0, Anzahl("Adressetikett", "name = 'Text'"))
-        Assert.Null(Feld("Text"))
+        Assert.Equal(4, Anzahl("Adressetikett", "name like 'Empf%'"))
         Maus(Feld("EmpfName"), "MouseDown", MouseButtons.Right, 2, 2)
         Deck.CMDAdrEinf.PerformClick()
         Assert.Equal(2, Deck.TabControl1.SelectedIndex)
         Assert.True(Deck.RBEmpfänger.Checked)
+    End Sub
+
+    Public Sub Neustart_J11_Werkzeug()
+        Assert.Equal(CInt(30 / 0.264583333333334 * 2), Feld("Text").Width, 1)
+        Assert.Equal(Color.Green.ToArgb, Feld("Text").ForeColor.ToArgb)
+        Assert.Equal(Deck.pbBack.Width, Feld("Linie--").Width, 2)
+        Maus(Feld("Text"), "MouseDown", MouseButtons.Right, 2, 2)
+        Antwort("Ja")
+        Deck.Cmdlösch.PerformClick()
+        Assert.Equal(0, Anzahl("Adressetikett", "name = 'Text'"))
+        Assert.Null(Feld("Text"))
     End Sub
 
     Public Sub J12_Zoom()
@@ -297,6 +353,11 @@ Public Module Szenarien
         Assert.Equal(1, Anzahl("Adressetikett", "name = 'Absenderlogo'"))
         Assert.Equal(0, Anzahl("Adressetikett", "name like 'Abs%' and name <> 'Absenderlogo'"))
         Assert.True(Deck.ABlock.Enabled)
+        ' das Logo wieder vom Etikett löschen
+        Maus(Feld("Absenderlogo"), "MouseDown", MouseButtons.Right, 2, 2)
+        Deck.Cmdlösch.PerformClick()
+        Assert.Equal(0, Anzahl("Adressetikett", "name = 'Absenderlogo'"))
+        Assert.Null(Feld("Absenderlogo"))
     End Sub
 
     Public Sub J31_Logos()
@@ -602,6 +663,11 @@ Public Module Szenarien
         Deck.CMDDruck.PerformClick()
         Assert.Equal({"Der Drucker 'Gibt es nicht' existiert nicht! Bitte korrigieren."}, Meldungen)
         aktDrucker = "PDF"
+        aktPapiergröße = "0"
+        Antwort("OK")
+        Deck.CMDDruck.PerformClick()
+        Assert.Contains("Keine Papiergröße eingestellt! Bitte korrigieren.", Meldungen)
+        aktPapiergröße = "A4"
         BtnArray(4).PerformClick()
         BtnArray(23).PerformClick()
         Feld("EmpfName").Text = "Nina Neu"
