@@ -614,7 +614,7 @@ Public Module Szenarien
 
     ''' <summary>Das PDF, das der PDF-Drucker seit dem Start dieses Szenarios geschrieben hat, fertig geschrieben.</summary>
     Private Function NeuesPdf() As String
-        Dim PdfOrdner As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
+        Dim PdfOrdner As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
         For Warten As Integer = 1 To 150
             If Directory.Exists(PdfOrdner) Then
                 For Each Datei As String In Directory.GetFiles(PdfOrdner, "*.pdf")
