@@ -29,7 +29,8 @@ Public Class Jobs
                     Assert.True(False, Szenario & ": nach 120 s abgebrochen" & Environment.NewLine & Ausgabe.Result)
                 End If
                 If Fehler.Result.Contains("Could not open display") And Versuch < 3 Then Continue For
-                Assert.True(Lauf.ExitCode = 0, Ausgabe.Result & Fehler.Result)
+                Dim Ergebnis As String() = Ausgabe.Result.Split({vbLf, vbCr}, StringSplitOptions.RemoveEmptyEntries)
+                Assert.True(Ergebnis.Contains("BESTANDEN") Or Ergebnis.Contains("BEENDET"), Ausgabe.Result & Fehler.Result)
                 Exit For
             End Using
         Next

@@ -612,13 +612,25 @@ Public Module Szenarien
         AddHandler Druck.PrintDocument1.PrintPage, Sub(s, a) Seiten += 1
     End Sub
 
-    ''' <summary>Das PDF, das der PDF-Drucker seit dem Start dieses Szenarios geschrieben hat, fertig geschrieben.</summary>
+    Private ReadOnly PdfOrdner As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+    Private Vorher As New List(Of String)
+
+    ''' <summary>Wartet, bis die Druckaufträge früherer Szenarien fertig sind, und merkt sich deren PDFs.</summary>
+    Private Sub PdfsMerken()
+        For Warten As Integer = 1 To 100
+            Dim Liste As Process = Process.Start(New ProcessStartInfo("lpstat", "-o") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            If Liste.StandardOutput.ReadToEnd.Trim = "" Then Exit For
+            Threading.Thread.Sleep(200)
+        Next
+        If Directory.Exists(PdfOrdner) Then Vorher = Directory.GetFiles(PdfOrdner, "*.pdf").ToList
+    End Sub
+
+    ''' <summary>Das PDF, das der PDF-Drucker seit PdfsMerken geschrieben hat, fertig geschrieben.</summary>
     Private Function NeuesPdf() As String
-        Dim PdfOrdner As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
         For Warten As Integer = 1 To 150
             If Directory.Exists(PdfOrdner) Then
                 For Each Datei As String In Directory.GetFiles(PdfOrdner, "*.pdf")
-                    If File.GetLastWriteTime(Datei) > Process.GetCurrentProcess.StartTime AndAlso File.ReadAllText(Datei).TrimEnd.EndsWith("%%EOF") Then Return Datei
+                    If Not Vorher.Contains(Datei) AndAlso File.ReadAllText(Datei).TrimEnd.EndsWith("%%EOF") Then Return Datei
                 Next
             End If
             Threading.Thread.Sleep(200)
@@ -657,6 +669,7 @@ Public Module Szenarien
     End Sub
 
     Public Sub J15_Drucken()
+        PdfsMerken()
         aktDrucker = "Gibt es nicht"
         BtnArray(0).PerformClick()
         Antwort("OK")
@@ -710,6 +723,7 @@ Public Module Szenarien
     End Sub
 
     Public Sub J17_Raster()
+        PdfsMerken()
         Deck.NurFormulareToolStripMenuItem.PerformClick()
         SeitenZählen()
         Druck.CMDDrucken.PerformClick()
@@ -726,6 +740,7 @@ Public Module Szenarien
     End Sub
 
     Public Sub J21_SerieDrucken()
+        PdfsMerken()
         ExcelQuelle()
         Quelle.lstTab.SelectedItem = "Adressen"
         Quelle.Dgv1.CurrentCell = Quelle.Dgv1.Item(2, 0)
@@ -772,6 +787,7 @@ Public Module Szenarien
     End Sub
 
     Public Sub J32_Adressliste()
+        PdfsMerken()
         Deck.TabControl1.SelectedIndex = 2
         Application.DoEvents()
         Deck.RBEmpfänger.Checked = True

@@ -7,7 +7,8 @@ Imports Mono.Data.Sqlite
 ''' so FrmDeck_Load takes that folder as the program folder, which gets fresh sample data first
 ''' (not with a second argument: then the program restarts on the data the first run left).
 ''' The scenario runs once the main window is shown; Nachher_&lt;scenario&gt;, if there is one,
-''' runs after the window has closed. Prints BESTANDEN or the failure, exit code 0 or 1.
+''' runs after the window has closed. Prints BESTANDEN or the failure. Mono's finalizers may still
+''' crash after that, so the printed line is the result, not the exit code.
 ''' </summary>
 Public Module Treiber
     Public ReadOnly Ordner As String = AppDomain.CurrentDomain.BaseDirectory
@@ -17,12 +18,17 @@ Public Module Treiber
         If Argumente.Length = 1 Then Beispieldaten()
         Dim Szenario As MethodInfo = GetType(Szenarien).GetMethod(Argumente(0))
         Dim Hauptfenster As Form = Global.Etiketten.My.MyProject.Forms.FrmDeck
+        ' Ends the program itself during the scenario (Datei > beenden): that is its result.
+        Dim Läuft As Boolean
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() If Läuft Then Console.WriteLine("BEENDET")
         AddHandler Hauptfenster.Shown, Sub()
+                                           Läuft = True
                                            Try
                                                Szenario.Invoke(Nothing, Nothing)
                                            Catch ex As TargetInvocationException
                                                Fehlschlag = ex.InnerException
                                            End Try
+                                           Läuft = False
                                            If Dialoge.Unerwartet IsNot Nothing And Fehlschlag Is Nothing Then Fehlschlag = New Exception("unerwarteter Dialog: " & Dialoge.Unerwartet)
                                            Application.Exit()
                                        End Sub
