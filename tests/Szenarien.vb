@@ -387,6 +387,9 @@ Public Module Szenarien
     Public Sub J22_Blatteinstellungen()
         Deck.TabControl1.SelectedIndex = 1
         Application.DoEvents()
+        Deck.lstBilder.SelectedItem = "umschlag.png"
+        Assert.NotNull(Deck.pbBack.Image)
+        Assert.NotNull(Deck.PanelVerw.Controls(23).BackgroundImage)
         Deck.CHKHintergrund.Checked = True
         Dialoge.Dialog = Deck.ColorDialog1
         Antwort("Farbe:LightBlue")
