@@ -169,7 +169,8 @@ Public Class FrmDruck
             Etikett.SetResolution(300, 300)
             Using b As Graphics = Graphics.FromImage(Etikett)
                 For Each c As Control In FrmDeck.pbBack.Controls
-                    If c.Tag Is Nothing OrElse c.Tag.ToString.Split("*"c).Length < 4 OrElse c.Tag.ToString.Split("*"c)(3) = "1" Then Continue For
+                    Dim Teile() As String = If(c.Tag Is Nothing, {}, c.Tag.ToString.Split("*"c))
+                    If Teile.Length < 4 OrElse Teile(3) = "1" Then Continue For
                     Dim Feld As New RectangleF(c.Left * mm * px, c.Top * mm * px, c.Width * mm * px, c.Height * mm * px)
                     If TypeOf c Is TextBox Then
                         Dim Feldtext As String = c.Text
