@@ -49,7 +49,7 @@ Module Adressverwaltung
                 If FrmDeck.RBmitAdresse.Checked Then
                     TBox = FrmDeck.pbBack.Controls("AbsName")
                     AktControl = FrmDeck.pbBack.Controls("AbsName")
-                    AktContrName = "Absname"
+                    AktContrName = "AbsName"
                     Dim aktLabel() As String = AbsenderInhalt(0).Split("*")
                     AktIndex = aktLabel(0)
                     AktAusgeblendet = "1"
@@ -359,11 +359,16 @@ Module Adressverwaltung
             cmd.Parameters.Clear()
             ' A new record's key is not known here, so the grid is reloaded and the row is found
             ' by name plus zus. Every match triggers a cell click, so with duplicates the last
-            ' match ends up current.
+            ' match ends up current. The count takes the new address, and the buttons that a new
+            ' address locked are enabled again.
             If Neu Then
                 FrmDeck.DBlesen()
                 For z = 0 To FrmDeck.DGVAdressen.Rows.Count - 1
                     FrmDeck.DGVAdressen.Rows(z).Visible = (FrmDeck.DGVAdressen.Rows(z).Cells(8).Value.ToString = AdrArt)
+                Next
+                If AdrArt = "a" Then AbsZahl = AbsZahl + 1 Else EmpfZahl = EmpfZahl + 1
+                For Each button As ToolStripItem In FrmDeck.ToolStripAdr.Items
+                    If TypeOf button Is ToolStripButton Then button.Enabled = True
                 Next
                 For z = 0 To FrmDeck.DGVAdressen.Rows.Count - 1
                     If FrmDeck.DGVAdressen.Rows(z).Cells(1).Value.ToString = FrmDeck.tbName.Text And FrmDeck.DGVAdressen.Rows(z).Cells(2).Value.ToString = FrmDeck.tbZus.Text Then
@@ -404,7 +409,11 @@ Module Adressverwaltung
             ' The connection is closed before the grid work. If that work throws, the catch calls
             ' Close again, which a closed OleDbConnection allows.
             con.Close()
-            FrmDeck.DGVAdressen.Rows.RemoveAt(FrmDeck.DGVAdressen.CurrentRow.Index)
+            ' The row leaves the selection first (Mono keeps a removed current row selected, which
+            ' throws later); the first address of the same kind becomes current below.
+            rowmerker = FrmDeck.DGVAdressen.CurrentRow.Index
+            FrmDeck.DGVAdressen.CurrentCell = Nothing
+            FrmDeck.DGVAdressen.Rows.RemoveAt(rowmerker)
             If FrmDeck.RBAbsender.Checked Then
                 ' The counter and label follow the checked radio button. At zero the fields are
                 ' emptied, and the delete, delete-all, move and copy commands are disabled.
@@ -412,7 +421,8 @@ Module Adressverwaltung
                 FrmDeck.LBLAdrAnz.Text = AbsZahl & " gespeicherte Absender"
                 If AbsZahl > 0 Then
                     For z = 0 To FrmDeck.DGVAdressen.Rows.Count - 1
-                        If FrmDeck.DGVAdressen.Item(8, rowmerker).Value.ToString = "a" Then
+                        If FrmDeck.DGVAdressen.Item(8, z).Value.ToString = "a" Then
+                            FrmDeck.DGVAdressen.CurrentCell = FrmDeck.DGVAdressen.Item(1, z)
                             FrmDeck.DgvAdressen_cellClick(sender, e)
                             Exit For
                         End If
@@ -435,7 +445,8 @@ Module Adressverwaltung
                 FrmDeck.LBLAdrAnz.Text = EmpfZahl & " gespeicherte Empfänger"
                 If EmpfZahl > 0 Then
                     For z = 0 To FrmDeck.DGVAdressen.Rows.Count - 1
-                        If FrmDeck.DGVAdressen.Item(8, rowmerker).Value.ToString = "e" Then
+                        If FrmDeck.DGVAdressen.Item(8, z).Value.ToString = "e" Then
+                            FrmDeck.DGVAdressen.CurrentCell = FrmDeck.DGVAdressen.Item(1, z)
                             FrmDeck.DgvAdressen_cellClick(sender, e)
                             Exit For
                         End If
@@ -462,7 +473,7 @@ Module Adressverwaltung
     End Sub
     Public Sub AlleAdrLöschen()
         ' Only the kind whose radio button is checked is confirmed and deleted, and one of the two
-        ' must be checked for CommandText to be set. Afterwards the whole grid is cleared.
+        ' must be checked for CommandText to be set. Afterwards the grid is read again.
         If FrmDeck.RBAbsender.Checked Then
             If MessageBox.Show("Wollen Sie wirklich alle gespeicherten Absender löschen?", "alle Absender löschen", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                 Exit Sub
@@ -487,7 +498,8 @@ Module Adressverwaltung
             Exit Sub
         End Try
         con.Close()
-        FrmDeck.DGVAdressen.Rows.Clear()
+        ' Reloading keeps the addresses of the other kind, hidden as the list shows none of this one.
+        FrmDeck.DBlesen()
         FrmDeck.LBLAdrAnz.Text = ""
         FrmDeck.tbName.Text = ""
         FrmDeck.tbZus.Text = ""
@@ -506,8 +518,8 @@ Module Adressverwaltung
         con.Open()
 
         Try
-            ' Switches adrart of record AdrMerkIndex between 'a' and 'e'. The grid is not changed
-            ' here.
+            ' Switches adrart of record AdrMerkIndex between 'a' and 'e'. The grid is read again
+            ' below and filtered by the checked kind's handler.
             If FrmDeck.RBAbsender.Checked Then
                 cmd.CommandText = "update sysadr set adrart = 'e' where auto = " & AdrMerkIndex
             Else
@@ -524,6 +536,9 @@ Module Adressverwaltung
 
         End Try
         con.Close()
+        FrmDeck.DBlesen()
+        FrmDeck.RBAbsender_CheckedChanged(sender, e)
+        FrmDeck.RBEmpfänger_CheckedChanged(sender, e)
         If FrmDeck.RBAbsender.Checked Then MessageBox.Show("Verschieben nach 'Empfänger' erfolgreich!", "Adresse kopieren", MessageBoxButtons.OK, MessageBoxIcon.Information)
         If FrmDeck.RBEmpfänger.Checked Then MessageBox.Show("Verschieben nach 'Absender' erfolgreich!", "Adresse kopieren", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub

@@ -112,7 +112,8 @@ Module Feldeinstellen
         ' The current control must be a TextBox. This cast is outside the Try.
         Dim aktTxtBox As TextBox = CType(AktControl, TextBox)
 
-        Dim schriftgr As Single = AktControl.Font.Size
+        ' The dialog shows the size at zoom 1, as the table holds it.
+        Dim schriftgr As Single = AktControl.Font.Size / Zoom
         If FrmDeck.NuUpdHöhe.Value = 0 Then FrmDeck.NuUpdHöhe.Value = 5
 
         Try
@@ -121,7 +122,7 @@ Module Feldeinstellen
             End With
             If FrmDeck.FontDialog1.ShowDialog = DialogResult.OK Then
                 'zeigt FontDialog
-                aktTxtBox.Font = New Font(FrmDeck.FontDialog1.Font.FontFamily, CInt(FrmDeck.FontDialog1.Font.Size * Zoom), FrmDeck.FontDialog1.Font.Style)
+                aktTxtBox.Font = New Font(FrmDeck.FontDialog1.Font.FontFamily, CSng(FrmDeck.FontDialog1.Font.Size * Zoom), FrmDeck.FontDialog1.Font.Style)
                 Fon = FrmDeck.FontDialog1.Font.Name
                 Siz = FrmDeck.FontDialog1.Font.Size
                 Forma = CType(FrmDeck.FontDialog1.Font.Style, Integer)

@@ -117,6 +117,7 @@ Partial Public Class FrmDeck
             Exit Sub
         End Try
         '-----------logos einlesen
+        LogoListBox.Items.Clear()
         AllFiles = Directory.GetFiles(Anwendungspfad & "Logos\")
         For Each s As String In AllFiles
             line = s
@@ -130,7 +131,7 @@ Partial Public Class FrmDeck
         Next
     End Sub
 
-    Private Sub RBEmpfänger_CheckedChanged(sender As Object, e As EventArgs) Handles RBEmpfänger.CheckedChanged
+    Public Sub RBEmpfänger_CheckedChanged(sender As Object, e As EventArgs) Handles RBEmpfänger.CheckedChanged
         If RBEmpfänger.Checked = True Then
             ' Without a recipient block the filter is left as it was.
             If EmpfVorh = False Then
@@ -163,7 +164,7 @@ Partial Public Class FrmDeck
             PBAbsLogo.Visible = False
         End If
     End Sub
-    Private Sub RBAbsender_CheckedChanged(sender As Object, e As EventArgs) Handles RBAbsender.CheckedChanged
+    Public Sub RBAbsender_CheckedChanged(sender As Object, e As EventArgs) Handles RBAbsender.CheckedChanged
         If RBAbsender.Checked = True Then
             If AbsVorh = False Then
                 MessageBox.Show("Kein Absenderblock angelegt!", "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -374,6 +375,8 @@ Partial Public Class FrmDeck
         Adressverwaltung.AdrVerschieben()
     End Sub
     Private Sub ToolStripButtonAdrSpeich_Click(sender As Object, e As EventArgs) Handles ToolStripButtonAdrSpeich.Click, AdresseSpeichernToolStripMenuItem.Click
+        ' The menu item saves only what the button would save.
+        If ToolStripButtonAdrSpeich.Enabled = False Then Exit Sub
         Adressverwaltung.AdresseSpeichern()
         Timer1Sec.Start()
         ' Gold colour and the OK image give visible feedback for the save, started together with
@@ -382,9 +385,9 @@ Partial Public Class FrmDeck
         ToolStripButtonAdrSpeich.Image = PBOK.Image
     End Sub
     Private Sub ToolStripButtonAdrÜbern_Click(sender As Object, e As EventArgs) Handles ToolStripButtonAdrÜbern.Click, DGVAdressen.CellDoubleClick
-        ' Refuses the transfer of a sender with the logo box checked while no picture in lstBilder
+        ' Refuses the transfer of a sender with the logo box checked while no logo in LogoListBox
         ' is selected.
-        If RBAbsender.Checked = True And CHKLogo.Checked = True And lstBilder.SelectedIndex = -1 Then
+        If RBAbsender.Checked = True And CHKLogo.Checked = True And LogoListBox.SelectedIndex = -1 Then
             MessageBox.Show("Kein Absenderlogo ausgewählt!", "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Else
             Adressverwaltung.Übernahme()
@@ -468,9 +471,12 @@ Partial Public Class FrmDeck
         PrintDocument1.PrinterSettings.DefaultPageSettings.Landscape = False
         PrintDocument1.DefaultPageSettings.Margins = New Margins(80, 10, 10, 0)
         ' PrintableArea is in hundredths of an inch; 80 is the left margin set above, and the
-        ' height loses the heading plus a 30 line reserve.
-        maxWidth = CInt(PrintDocument1.DefaultPageSettings.PrintableArea.Width) - 80
-        maxHeight = CInt(PrintDocument1.DefaultPageSettings.PrintableArea.Height) - ÜberschrHöhe - 30
+        ' height loses the heading plus a 30 line reserve. Mono gives a CUPS printer an empty
+        ' PrintableArea; then the page less its margins (80 + 10 across, 10 down) stands for it.
+        Dim Druckbereich As RectangleF = PrintDocument1.DefaultPageSettings.PrintableArea
+        If Druckbereich.Width = 0 Then Druckbereich = New RectangleF(0, 0, PrintDocument1.DefaultPageSettings.PaperSize.Width - 90, PrintDocument1.DefaultPageSettings.PaperSize.Height - 10)
+        maxWidth = CInt(Druckbereich.Width) - 80
+        maxHeight = CInt(Druckbereich.Height) - ÜberschrHöhe - 30
 
         Dim rowIndex As Integer
         ' Page details are rebuilt on every print or preview run, keyed by page number from 0.

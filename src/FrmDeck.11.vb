@@ -16,14 +16,22 @@ Partial Public Class FrmDeck
                             Using fontAdrZell As New Font("Sans Serif", 9, FontStyle.Regular)
                                 Using fontSeite As New Font("Arial", 8, FontStyle.Regular)
                                     Dim yStart As Integer = 20
+                                    ' libgdiplus sets text straight on a printer at wrong places (as
+                                    ' for the labels in FrmDruck), so the page is drawn as a picture
+                                    ' first, with 300 dots an inch (100 dpi scaled by 3, so that
+                                    ' font sizes stay right), and the picture is printed.
+                                    Dim Seite As New Bitmap(e.PageBounds.Width * 3, e.PageBounds.Height * 3)
+                                    Seite.SetResolution(100, 100)
+                                    Dim g As Graphics = Graphics.FromImage(Seite)
+                                    g.ScaleTransform(3, 3)
                                     rect = New Rectangle(0, yStart, 200, 20)
                                     strf.Alignment = StringAlignment.Near
                                     'Hier wird der kleine Text oben links gedruckt
-                                    e.Graphics.DrawString("zendedor-Etiketten", fntNDS, Brushes.Black, rect, strf)
+                                    g.DrawString("zendedor-Etiketten", fntNDS, Brushes.Black, rect, strf)
                                     rect = New Rectangle(100, yStart, 400, 30)
                                     strf.Alignment = StringAlignment.Center
-                                    If Druckauswahl = "e" Then e.Graphics.DrawString("Adressen (Empfänger)", fnthead, Brushes.Black, rect, strf)
-                                    If Druckauswahl = "a" Then e.Graphics.DrawString("Adressen (Absender)", fnthead, Brushes.Black, rect, strf)
+                                    If Druckauswahl = "e" Then g.DrawString("Adressen (Empfänger)", fnthead, Brushes.Black, rect, strf)
+                                    If Druckauswahl = "a" Then g.DrawString("Adressen (Absender)", fnthead, Brushes.Black, rect, strf)
 
 
                                     yStart = ÜberschrHöhe + 20
@@ -41,17 +49,19 @@ Partial Public Class FrmDeck
                                         For j As Integer = 0 To 3 'Hier wird die Kopfzeile gedruckt
                                             rect = New Rectangle(xStart, yStart, 175, 25)
                                             DGVHeaderZelle = DGVAdressen.Columns(j + 1).HeaderCell
-                                            e.Graphics.FillRectangle(New SolidBrush(Color.LightGray), rect)
-                                            e.Graphics.DrawRectangle(Pens.Black, rect)
+                                            g.FillRectangle(New SolidBrush(Color.LightGray), rect)
+                                            g.DrawRectangle(Pens.Black, rect)
                                             If Not DGVHeaderZelle.Value Is Nothing Then
                                                 rect = New Rectangle(xStart, yStart + 3, 175, 18)
 
-                                                e.Graphics.DrawString(DGVHeaderZelle.Value.ToString, fontAdrsHead, Brushes.Black, rect, strf)
+                                                g.DrawString(DGVHeaderZelle.Value.ToString, fontAdrsHead, Brushes.Black, rect, strf)
                                             End If
                                             xStart += 175
                                         Next j
                                         yStart += 30
-                                        Dim DGVZeileX As Integer = 0 'Zeilenindex, damit nur Zeile der Sollgruppe gedruckt wird.
+                                        ' Static, so that each page goes on after the last address of the page before.
+                                        Static DGVZeileX As Integer 'Zeilenindex, damit nur Zeile der Sollgruppe gedruckt wird.
+                                        If iPage = 0 Then DGVZeileX = 0
                                         ' The bound is inclusive, so startRow + rows is printed as
                                         ' well. The value of i only decides the shading, not which
                                         ' grid row is read.
@@ -68,8 +78,8 @@ Partial Public Class FrmDeck
                                                         rect = New Rectangle(xStart, yStart, 175, 30)
                                                         ' Only even values of i get the translucent grey
                                                         ' fill (alpha 116), which gives the banded rows.
-                                                        If i Mod 2 = 0 Then e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(116, 229, 229, 229)), rect)
-                                                        e.Graphics.DrawString(DGVZelle.Value.ToString(), fontAdrZell, Brushes.Black, rect, strf)
+                                                        If i Mod 2 = 0 Then g.FillRectangle(New SolidBrush(Color.FromArgb(116, 229, 229, 229)), rect)
+                                                        g.DrawString(DGVZelle.Value.ToString(), fontAdrZell, Brushes.Black, rect, strf)
                                                         xStart += 175
                                                     Next j
                                                     ' Moving the start past the printed row keeps the
@@ -83,15 +93,19 @@ Partial Public Class FrmDeck
 
                                         'Ende Adressenausdruck.
                                         'die nächsten Zeilen für Objekt. Koordinaten = Links, Abstand = oben
-                                        yStart = PrintDocument1.DefaultPageSettings.PrintableArea.Height - ÜberschrHöhe + 10
+                                        ' maxHeight is the printable height less the heading and the 30 line reserve.
+                                        yStart = maxHeight + 30 + 10
                                         rect = New Rectangle(300, yStart, 180, 15)
                                         strf.Alignment = StringAlignment.Center
-                                        e.Graphics.DrawString("Seite " & iPage + 1 & " von " & pages.Count, fontSeite, Brushes.Black, rect, strf)
+                                        g.DrawString("Seite " & iPage + 1 & " von " & pages.Count, fontSeite, Brushes.Black, rect, strf)
                                         ' The date box ends 5 px inside maxWidth, which aligns it
                                         ' to the right edge.
                                         rect = New Rectangle(maxWidth - 180, yStart, 175, 15)
                                         strf.Alignment = StringAlignment.Near
-                                        e.Graphics.DrawString("Ausdruck am " & DateTime.Now.ToString("dd.MM.yyyy"), fontSeite, Brushes.Black, rect, strf)
+                                        g.DrawString("Ausdruck am " & DateTime.Now.ToString("dd.MM.yyyy"), fontSeite, Brushes.Black, rect, strf)
+                                        g.Dispose()
+                                        e.Graphics.DrawImage(Seite, 0, 0, e.PageBounds.Width, e.PageBounds.Height)
+                                        Seite.Dispose()
 
                                         ' Leaving the sub here is what splits the output into
                                         ' pages. Without Exit Sub the loop would draw every page
@@ -129,14 +143,14 @@ Partial Public Class FrmDeck
     End Sub
 
     Private Sub ExceltabelleToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExceltabelleToolStripMenuItem.Click
-        ' Excel and Access sources exclude each other. Quelle is set only when the dialog is
-        ' confirmed.
-        ExcSerie = True
-        AccSerie = False
-        GBButtons.Enabled = False
+        ' Excel and Access sources exclude each other. The kind, Quelle and the locked positions
+        ' are set only when the dialog is confirmed.
         OpenFileDialog1.Title = "Quelle für Serie auswählen"
         OpenFileDialog1.Filter = "Excel-Dateien|*.xls;*.xlsx"
         If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
+            ExcSerie = True
+            AccSerie = False
+            GBButtons.Enabled = False
             Me.Cursor = Cursors.WaitCursor
             Quelle = OpenFileDialog1.FileName
             FrmQuelle.Show()
@@ -145,12 +159,12 @@ Partial Public Class FrmDeck
     End Sub
 
     Private Sub AccessDatenbankToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AccessDatenbankToolStripMenuItem.Click
-        AccSerie = True
-        ExcSerie = False
-        GBButtons.Enabled = False
         OpenFileDialog1.Title = "Quelle für Serie auswählen"
         OpenFileDialog1.Filter = "Access-Dateien|*.mdb;*.accdb"
         If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
+            AccSerie = True
+            ExcSerie = False
+            GBButtons.Enabled = False
             Me.Cursor = Cursors.WaitCursor
             Quelle = OpenFileDialog1.FileName
             FrmQuelle.Show()
@@ -205,8 +219,9 @@ Partial Public Class FrmDeck
         PanelSerie.Visible = False
         PanelEtikett.BackColor = Color.PapayaWhip
         ' Cancelling the series re-enables the button group that was disabled when a source was
-        ' chosen.
+        ' chosen, and shows "alle auswählen" again where the sheet has several positions.
         GBButtons.Enabled = True
+        chkAlles.Visible = aktAufklanz > 1
     End Sub
 
     Private Sub CMDKopier_Click(sender As Object, e As EventArgs) Handles CMDKopier.Click
@@ -382,10 +397,13 @@ Partial Public Class FrmDeck
             ' A background colour replaces the picture, so the picture list is disabled and the
             ' picture is cleared.
             lstBilder.Enabled = False
-            ' PanelVerw holds one control per label, index 0 to aktAufklanz - 1. GBButtons is
-            ' recoloured only when a sheet has more than one label.
-            For i = 0 To aktAufklanz - 1
+            ' PanelVerw holds one control per label that the sheet preview shows, also before the
+            ' count is saved, GBButtons one per saved position. GBButtons is recoloured only when
+            ' a sheet has more than one label.
+            For i = 0 To PanelVerw.Controls.Count - 1
                 PanelVerw.Controls.Item(i).BackColor = ColorDialog1.Color
+            Next
+            For i = 0 To GBButtons.Controls.Count - 1
                 If aktAufklanz > 1 Then GBButtons.Controls.Item(i).BackColor = ColorDialog1.Color
             Next
             pbBack.Image = Nothing
@@ -426,7 +444,8 @@ Partial Public Class FrmDeck
             TBox = AktControl
             Fon = TBox.Font.Name
             Forma = TBox.Font.Style
-            Siz = TBox.Font.Size
+            ' The table holds the size at zoom 1; the screen shows it times Zoom.
+            Siz = Math.Round(TBox.Font.Size / Zoom, 2)
             Alig = TBox.TextAlign
             Tex = TBox.Text
             AktGrafik = ""

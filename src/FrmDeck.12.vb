@@ -161,9 +161,9 @@ Partial Public Class FrmDeck
         ' Both buttons raise CheckedChanged on a switch, so only the newly checked one acts.
         If (Formular_geladen = True) Then
             If RBRechtsbündig.Checked = True Then
-                ' The left offset is sheet width minus label width, e.g. 210 - 100 = 110. A value
-                ' outside the control's range throws.
-                updrdLinks.Value = CDec(aktBlattH) - CDec(aktBreite)
+                ' The left offset is sheet width minus the label width in its spinner, e.g.
+                ' 210 - 100 = 110. A value outside the control's range throws.
+                updrdLinks.Value = CDec(aktBlattH) - UPDBreite.Value
                 CMDFormularspeichern.BackColor = Color.OrangeRed
             End If
         End If

@@ -231,28 +231,15 @@ Partial Public Class FrmDeck
         ' reorder the recent list.
         If Not Etikett_laden Then
             Treffer = False
-            ' Slot 0 always holds the current template. If it is already in slots 1 to 4, the
-            ' entries after that slot move up one and the last slot is emptied, so it never
-            ' appears twice.
-            ZuletztGeöffnetToolStripMenuItem.DropDownItems(0).Text = aktAufkl
-            For tt As Integer = 1 To 4
+            ' Slot 0 always holds the current template. If it is already in the list, the entries
+            ' before its slot move down one, so the template left comes second and none appears
+            ' twice.
+            For tt As Integer = 0 To 4
                 If ZuletztGeöffnetToolStripMenuItem.DropDownItems(tt).Text = aktAufkl Then
-                    Select Case tt
-                        Case 1
-                            ZuletztGeöffnetToolStripMenuItem.DropDownItems(tt).Text = ZuletztGeöffnetToolStripMenuItem.DropDownItems(tt + 1).Text
-                            ZuletztGeöffnetToolStripMenuItem.DropDownItems(tt + 1).Text = ZuletztGeöffnetToolStripMenuItem.DropDownItems(tt + 2).Text
-                            ZuletztGeöffnetToolStripMenuItem.DropDownItems(tt + 2).Text = ZuletztGeöffnetToolStripMenuItem.DropDownItems(tt + 3).Text
-                            ZuletztGeöffnetToolStripMenuItem.DropDownItems(tt + 3).Text = ""
-                        Case 2
-                            ZuletztGeöffnetToolStripMenuItem.DropDownItems(tt).Text = ZuletztGeöffnetToolStripMenuItem.DropDownItems(tt + 1).Text
-                            ZuletztGeöffnetToolStripMenuItem.DropDownItems(tt + 1).Text = ZuletztGeöffnetToolStripMenuItem.DropDownItems(tt + 2).Text
-                            ZuletztGeöffnetToolStripMenuItem.DropDownItems(tt + 2).Text = ""
-                        Case 3
-                            ZuletztGeöffnetToolStripMenuItem.DropDownItems(tt).Text = ZuletztGeöffnetToolStripMenuItem.DropDownItems(tt + 1).Text
-                            ZuletztGeöffnetToolStripMenuItem.DropDownItems(tt + 1).Text = ""
-                        Case 4
-                            ZuletztGeöffnetToolStripMenuItem.DropDownItems(tt).Text = ""
-                    End Select
+                    For k As Integer = tt To 1 Step -1
+                        ZuletztGeöffnetToolStripMenuItem.DropDownItems(k).Text = ZuletztGeöffnetToolStripMenuItem.DropDownItems(k - 1).Text
+                    Next
+                    ZuletztGeöffnetToolStripMenuItem.DropDownItems(0).Text = aktAufkl
                     ' Letzte is copied back from the menu texts so the two stay in step for
                     ' Nutzerspeichern.
                     Letzte(0) = aktAufkl
@@ -267,6 +254,7 @@ Partial Public Class FrmDeck
             ' No match: slots 1 to 4 take the previous Letzte(0) to Letzte(3) and the oldest entry
             ' drops out. Example: Letzte A,B,C,D,E and choosing F gives F,A,B,C,D.
             If Treffer = False Then
+                ZuletztGeöffnetToolStripMenuItem.DropDownItems(0).Text = aktAufkl
                 ZuletztGeöffnetToolStripMenuItem.DropDownItems(1).Text = Letzte(0)
                 ZuletztGeöffnetToolStripMenuItem.DropDownItems(2).Text = Letzte(1)
                 ZuletztGeöffnetToolStripMenuItem.DropDownItems(3).Text = Letzte(2)

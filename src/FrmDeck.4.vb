@@ -79,12 +79,13 @@ Partial Public Class FrmDeck
             If aktZoom.Length > 0 Then
                 Zoom = CDbl(aktZoom)
                 tbZoom.Text = "Zoom" & Environment.NewLine & CStr(Zoom * 100) & " %"
-                TBarZoom.Value = CInt(aktZoom) * 5
+                TBarZoom.Value = CInt(Zoom * 5)
             Else
                 Zoom = 1
                 tbZoom.Text = "Zoom" & Environment.NewLine & CStr(Zoom * 100) & " %"
             End If
         End If
+        updZoom.Value = CDec(Zoom * 100)
 
 
         ZoomGeändert = False

@@ -46,6 +46,7 @@ Partial Public Class FrmDeck
             Try
                 reader = cmd.ExecuteReader
                 'erstmal schauen, ob die Adresse schon vorhanden ist
+                Treffer = False
                 Do While reader.Read()
                     ' An address counts as already stored only if all four fields match and adrart
                     ' is "e".
@@ -102,6 +103,12 @@ Partial Public Class FrmDeck
             End Try
             cmd.Parameters.Clear()
             con.Close()
+            ' A recipient kept in the address book shows in its list.
+            If Treffer = False Then
+                DBlesen()
+                RBAbsender_CheckedChanged(sender, e)
+                RBEmpfänger_CheckedChanged(sender, e)
+            End If
         End If
         RTBinfo.Visible = False
         TBarZoom.Visible = False

@@ -113,8 +113,8 @@ Partial Public Class FrmDeck
             ' stored breite '1' and höhe '50'.
             .Width = 3.7795275590551087 * Zoom
             .Height = 188.97637795275543 * Zoom
-            ' Placed 10 mm (37.795 px) right of the label's left edge.
-            .Location = New Point(pbBack.Left + CInt(37.795275590551086 * Zoom), pbBack.Top)
+            ' Placed at the label's top left corner, where it is stored.
+            .Location = New Point(pbBack.Left, pbBack.Top)
             .BackColor = Color.Black
             .Visible = True
             .BringToFront()
@@ -130,8 +130,8 @@ Partial Public Class FrmDeck
     End Sub
 
     ''' <summary>
-    ''' Adds a horizontal black line, stored as 50 mm wide and 1 mm high, and placed 10 mm below the
-    ''' label's top edge.
+    ''' Adds a horizontal black line, stored as 50 mm wide and 1 mm high, and placed at the label's
+    ''' top left corner.
     ''' </summary>
     Private Sub TBWaag_Click(sender As Object, e As EventArgs) Handles tbWaag.Click
         BacColor = ColorTranslator.ToHtml(Drawing.Color.Black)
@@ -162,7 +162,7 @@ Partial Public Class FrmDeck
             .Name = "Linie--"
             .Width = 188.97637795275543 * Zoom
             .Height = 3.7795275590551087 * Zoom
-            .Location = New Point(pbBack.Left, pbBack.Top + CInt(37.795275590551086 * Zoom))
+            .Location = New Point(pbBack.Left, pbBack.Top)
             .BackColor = Color.Black
             .Visible = True
             .BringToFront()

@@ -14,6 +14,14 @@ Partial Public Class FrmDeck
         tbZoom.Text = "Zoom" & Environment.NewLine & Zoom * 100 & " %"
 
         ZoomGeändert = True
+        ' Column 1 of the grid holds the label name. Only the first matching row gets the new
+        ' zoom in column 17, before the form is built again, so that its text takes the new zoom.
+        For zeile = 0 To DgvFormulare.Rows.Count - 1
+            If DgvFormulare(1, zeile).Value.ToString = aktAufkl Then
+                DgvFormulare(17, zeile).Value = Zoom
+                Exit For
+            End If
+        Next
         Formularauswählen()
 
         'Neuen Zoomfaktor in sysetik hinzufügen
@@ -34,26 +42,6 @@ Partial Public Class FrmDeck
             cmd.ExecuteNonQuery()
             cmd.Parameters.Clear()
             con.Close()
-
-            Dim ctls As Object
-            For Each ctls In pbBack.Controls
-                If TypeOf (ctls) Is TextBox Then
-                    Dim tb As New TextBox
-                    tb = CType(ctls, TextBox)
-                    ' The current font size of each text box is multiplied by Zoom. For example,
-                    ' 10 pt at Zoom 1.2 becomes 12 pt.
-                    tb.Font = New Font(tb.Font.FontFamily, tb.Font.Size * Zoom)
-                End If
-            Next
-
-            ' Column 1 of the grid holds the label name. Only the first matching row gets the new
-            ' zoom in column 17.
-            For zeile = 0 To DgvFormulare.Rows.Count - 1
-                If DgvFormulare(1, zeile).Value.ToString = aktAufkl Then
-                    DgvFormulare(17, zeile).Value = Zoom
-                    Exit For
-                End If
-            Next
 
         Catch ex As Exception
             MessageBox.Show(ex.Message & Environment.NewLine & "Fehler beim Speichern des Formulars!")

@@ -56,8 +56,8 @@ Public Class FrmQuelle
         If AccSerie Then
             prüfDB = Quelle
             Tableprüf()
-            ' TabAnz is the last index in Tabs, not the count, so the loop includes it.
-            For ab = 0 To TabAnz
+            ' TabAnz is the count of tables in Tabs, so the loop ends before it.
+            For ab = 0 To TabAnz - 1
                 lstTab.Items.Add(Tabs(ab))
             Next
 
@@ -105,6 +105,9 @@ Public Class FrmQuelle
     End Sub
 
     Private Sub LstTab_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lstTab.SelectedIndexChanged
+        ' Under Mono the list keeps the mouse captured while its click raises this, so a click on
+        ' cancel during the load would reach the list and start the load again: it lets go first.
+        lstTab.Capture = False
 
         ' Zero means no column is assigned. CMDWeiter only reads columns with an index above 1.
         NamSpalte = 0
@@ -201,6 +204,9 @@ Public Class FrmQuelle
                 xlApp.Quit()
                 MessageBox.Show("Die Tabelle '" & lstTab.SelectedItem.ToString & "' ist leer!", "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 FrmProgress.Close()
+                ' Without a series the main window is as before: its positions can be picked again.
+                ExcSerie = False
+                FrmDeck.GBButtons.Enabled = True
                 Me.Cursor = Cursors.Default
                 Me.Close()
                 Exit Sub
@@ -352,19 +358,20 @@ Public Class FrmQuelle
     Private Sub CmdZeileintr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdZeileintr.Click
 
         ' The button is enabled only after both boxes parse as integers. Example: 3 to 5 marks the
-        ' rows numbered 3, 4 and 5 (grid indexes 2..4), giving a count of 3.
+        ' rows numbered 3, 4 and 5 (grid indexes 2..4), giving a count of 3; only existing rows
+        ' are marked and counted.
         zz = CInt(tbVon.Text)
         tt = CInt(tbBis.Text)
-
+        ausgewählt = 0
         For i = 0 To Dgv1.RowCount - 1
             If (i + 1 >= zz And i + 1 <= tt) Then
                 Dgv1.Item(1, i).Value = "X"
+                ausgewählt += 1
             Else
                 Dgv1.Item(1, i).Value = ""
             End If
         Next
-        lblAnz.Text = Dgv1.RowCount & " Datensätze" & " - " & tt - zz + 1 & " ausgewählt"
-        ausgewählt = tt - zz + 1
+        lblAnz.Text = Dgv1.RowCount & " Datensätze" & " - " & ausgewählt & " ausgewählt"
         cmdAlle.Enabled = True
         cmdKeine.Enabled = True
     End Sub

@@ -319,11 +319,11 @@ Module modDB
     End Sub
     ''' <summary>
     ''' Checks only the names Tabs got from the last Tableprüf call, that is against prüfDB, without
-    ''' querying any database.
+    ''' querying any database. Table names do not depend on case.
     ''' </summary>
     Public Function TableExists(ByVal akttab As String) As Boolean
         For i As Integer = 0 To 99
-            If akttab = Tabs(i) Then
+            If LCase(akttab) = LCase(Tabs(i)) Then
                 Return True
             End If
         Next

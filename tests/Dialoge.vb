@@ -2,8 +2,8 @@ Imports System.Reflection
 
 ''' <summary>
 ''' Answers the program's modal dialogs from a queue, so that no test waits on one: "Ja", "Nein",
-''' "OK", "Abbrechen", "Text:..." for an InputBox, "Datei:..." for the file dialog and "Farbe:..." for
-''' the colour dialog in Dialog.
+''' "OK", "Abbrechen", "Text:..." for an InputBox, "Datei:..." for the file dialog, "Farbe:..." for
+''' the colour dialog and "Schrift:size" for the font dialog in Dialog.
 ''' Each dialog's message is kept in Meldungen. A dialog with no answer queued is cancelled and
 ''' noted in Unerwartet.
 ''' </summary>
@@ -51,6 +51,11 @@ Public Module Dialoge
             ElseIf Nächste.StartsWith("Datei:") Then
                 Privat(Dialog, "fileNameComboBox").Text = Nächste.Substring(6)
                 CType(Privat(Dialog, "openSaveButton"), Button).PerformClick()
+            ElseIf Nächste.StartsWith("Schrift:") Then
+                ' notes the size that the font dialog shows, then answers with the size asked for
+                Meldungen.Add("Schriftgröße " & CType(Dialog, FontDialog).Font.Size)
+                CType(Dialog, FontDialog).Font = New Font(CType(Dialog, FontDialog).Font.FontFamily, CSng(Nächste.Substring(8)))
+                Fenster.DialogResult = DialogResult.OK
             ElseIf Nächste.StartsWith("Farbe:") Then
                 CType(Dialog, ColorDialog).Color = Color.FromName(Nächste.Substring(6))
                 Fenster.DialogResult = DialogResult.OK

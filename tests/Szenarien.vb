@@ -92,10 +92,17 @@ Public Module Szenarien
         Assert.NotNull(Deck.pbBack.Image)
         Assert.Equal("Drucksache", Feld("Text").Text)
         Assert.Equal("Briefumschlag", Deck.ZuletztGeöffnetToolStripMenuItem.DropDownItems(0).Text)
+        ' das verlassene Formular steht an zweiter Stelle, keines doppelt
+        Assert.Equal("Adressetikett", Deck.ZuletztGeöffnetToolStripMenuItem.DropDownItems(1).Text)
         Deck.CBEtiketten.SelectedItem = "Adressetikett"
         Assert.Equal(24, Deck.GBButtons.Controls.Count)
         Assert.Equal("Adressetikett", Deck.ZuletztGeöffnetToolStripMenuItem.DropDownItems(0).Text)
         Assert.Equal("Briefumschlag", Deck.ZuletztGeöffnetToolStripMenuItem.DropDownItems(1).Text)
+        Assert.Equal({"Adressetikett", "Briefumschlag", "", "", ""}, Letzte)
+    End Sub
+
+    Public Sub Nachher_J03_FormularWählen()
+        Assert.Equal("Adressetikett|Briefumschlag|", Wert("select letzte1 || '|' || letzte2 || '|' || letzte3 from sysnutzer where ID = 1"))
     End Sub
 
     Public Sub J04_ZuletztGeöffnet()
@@ -139,6 +146,13 @@ Public Module Szenarien
         Dim Neu As Control = Deck.pbBack.Controls.Cast(Of Control).First(Function(c) c.Name = "Linie--")
         Assert.Equal(Wert("select max([index]) from Adressetikett"), Neu.Tag.ToString.Split("*"c)(0))
         Assert.True(Neu.Width > Neu.Height)
+        ' gezeigt, wo sie gespeichert ist
+        Assert.Equal(New Point(CInt(CDbl(Wert("select links from Adressetikett where [index] = " & Wert("select max([index]) from Adressetikett"))) / 0.264583333333334 * Zoom), CInt(CDbl(Wert("select oben from Adressetikett where [index] = " & Wert("select max([index]) from Adressetikett"))) / 0.264583333333334 * Zoom)), Neu.Location)
+        Assert.Equal(Neu.Location, Feld("Linie|").Location)
+    End Sub
+
+    Public Sub Neustart_J07_Linien()
+        Assert.Equal(New Point(0, 0), Feld("Linie|").Location)
     End Sub
 
     Public Sub J08_Blöcke()
@@ -174,6 +188,8 @@ Public Module Szenarien
         Maus(Empfänger, "MouseUp", MouseButtons.Left, 25, 15)
         Assert.Equal(Links + 20, Empfänger.Left)
         Assert.Equal(Math.Round((Links + 20) * 0.264583333333334 / 2, 1), CDbl(Wert("select links from Adressetikett where name = 'EmpfName'")))
+        ' die Schriftgröße bleibt die beim Zoom 1
+        Assert.Equal(8.0, CDbl(Wert("select fontsize from Adressetikett where name = 'EmpfName'")))
         ' nach rechts aus dem Etikett gezogen: wieder am rechten Rand
         Maus(Empfänger, "MouseDown", MouseButtons.Left, 5, 5)
         Maus(Empfänger, "MouseMove", MouseButtons.Left, 500, 5)
@@ -186,6 +202,7 @@ Public Module Szenarien
         Maus(Feld("Text"), "MouseUp", MouseButtons.Left, 2, 2)
         Feld("Text").Text = "Hallo Welt"
         Assert.Equal("Hallo Welt", Wert("select textinh from Adressetikett where name = 'Text'"))
+        Assert.Equal(5.0, CDbl(Wert("select fontsize from Adressetikett where name = 'Text'")))
     End Sub
 
     Public Sub J11_Werkzeug()
@@ -207,6 +224,15 @@ Public Module Szenarien
         Assert.Equal("1", Wert("select ausblend from Adressetikett where name = 'Text'"))
         Deck.CMDeinblend.PerformClick()
         Assert.Equal("0", Wert("select ausblend from Adressetikett where name = 'Text'"))
+        ' der Schriftdialog zeigt und speichert die Größe beim Zoom 1, der Bildschirm das Doppelte
+        Maus(Feld("EmpfName"), "MouseDown", MouseButtons.Right, 2, 2)
+        Dialoge.Dialog = Deck.FontDialog1
+        Antwort("Schrift:12")
+        Deck.CmdFont.PerformClick()
+        Assert.Contains("Schriftgröße 8", Meldungen)
+        Assert.Equal(12.0, CDbl(Wert("select fontsize from Adressetikett where name = 'EmpfName'")))
+        Assert.Equal(24.0F, Feld("EmpfName").Font.Size)
+        Maus(Feld("Text"), "MouseDown", MouseButtons.Right, 2, 2)
         ' die Linie auf die Breite des Etiketts, das Bild proportional und neu
         Maus(Feld("Linie--"), "MouseDown", MouseButtons.Right, 2, 1)
         Deck.CmdanglW.PerformClick()
@@ -244,13 +270,32 @@ Public Module Szenarien
     End Sub
 
     Public Sub J12_Zoom()
+        Assert.Equal(200D, Deck.updZoom.Value)
         Deck.tbZoom.PerformClick()
         Assert.True(Deck.TBarZoom.Visible)
+        ' ein Schritt: die Schrift wie nach einem Neustart bei 180 %
+        Deck.TBarZoom.Value = 9
+        Auslösen(Deck.TBarZoom, "Scroll", EventArgs.Empty)
+        Assert.Equal(8 * 1.8, Feld("EmpfName").Font.Size, 1)
         Deck.TBarZoom.Value = 5
         Auslösen(Deck.TBarZoom, "Scroll", EventArgs.Empty)
         Assert.Equal(1.0, Zoom)
+        Assert.Equal(8.0F, Feld("EmpfName").Font.Size)
+        Assert.Equal(100D, Deck.updZoom.Value)
         Assert.Equal(CInt(70 / 0.264583333333334), Deck.pbBack.Width)
         Assert.Equal("1", Wert("select zoom from sysetik where etik = 'Adressetikett'"))
+        ' 40 %: das Formular öffnet wieder, der Regler steht beim gespeicherten Zoom
+        Deck.TBarZoom.Value = 2
+        Auslösen(Deck.TBarZoom, "Scroll", EventArgs.Empty)
+        Deck.CBEtiketten.SelectedItem = "Briefumschlag"
+        Deck.CBEtiketten.SelectedItem = "Adressetikett"
+        Assert.Equal(2, Deck.TBarZoom.Value)
+    End Sub
+
+    Public Sub Neustart_J12_Zoom()
+        Assert.Equal(2, Deck.TBarZoom.Value)
+        Assert.Equal(40D, Deck.updZoom.Value)
+        Assert.Equal(8 * 0.4, Feld("EmpfName").Font.Size, 1)
     End Sub
 
     Public Sub J13_Formularinfo()
@@ -290,11 +335,18 @@ Public Module Szenarien
     Public Sub J27_AdresseSpeichern()
         Adresse(Deck.RBEmpfänger, "Anna Schmidt")
         Deck.ToolstripbuttonNeueAdr.PerformClick()
+        ' ohne Name und Zusatz speichert auch das Menü nichts
+        Deck.AdresseSpeichernToolStripMenuItem.PerformClick()
+        Assert.Equal(5, Anzahl("sysadr"))
         Deck.tbName.Text = "Karl Klein"
+        Auslösen(Deck.tbName, "LostFocus", EventArgs.Empty)
         Deck.tbStr.Text = "Ufer 2"
         Deck.tbOrt.Text = "24103 Kiel"
         Deck.AdresseSpeichernToolStripMenuItem.PerformClick()
         Assert.Equal(1, Anzahl("sysadr", "name = 'Karl Klein' and str = 'Ufer 2' and adrart = 'e'"))
+        Assert.Equal("4 gespeicherte Empfänger", Deck.LBLAdrAnz.Text)
+        Assert.True(Deck.ToolstripbuttonNeueAdr.Enabled And Deck.ToolStripButtonAdrLösch.Enabled)
+        Assert.Equal({"firma.png"}, Deck.LogoListBox.Items.Cast(Of String))
         Adresse(Deck.RBEmpfänger, "Anna Schmidt")
         Deck.tbOrt.Text = "50668 Köln"
         Deck.ToolStripButtonAdrSpeich.PerformClick()
@@ -311,11 +363,28 @@ Public Module Szenarien
         Deck.AdrLöschenToolStripMenuItem.PerformClick()
         Assert.Equal(0, Anzahl("sysadr", "name = 'Max Mustermann'"))
         Assert.Equal("2 gespeicherte Empfänger", Deck.LBLAdrAnz.Text)
-        Assert.Equal("Peter Weber", Deck.tbName.Text)
+        Assert.Equal("Anna Schmidt", Deck.tbName.Text)
         Antwort("Ja")
         Deck.ToolStripButtonAlleAdrLösch.PerformClick()
         Assert.Equal(0, Anzahl("sysadr", "adrart = 'e'"))
         Assert.Equal(2, Anzahl("sysadr", "adrart = 'a'"))
+        Assert.Equal(0, Deck.DGVAdressen.Rows.GetRowCount(DataGridViewElementStates.Visible))
+        Deck.RBAbsender.Checked = True
+        Assert.Equal(2, Deck.DGVAdressen.Rows.GetRowCount(DataGridViewElementStates.Visible))
+    End Sub
+
+    Public Sub J28_AbsenderLöschen()
+        Adresse(Deck.RBAbsender, "Erika Musterfrau")
+        Antwort("Ja")
+        Deck.ToolStripButtonAdrLösch.PerformClick()
+        ' danach Feld und Schlüssel der Adresse, die jetzt in der Liste steht
+        Assert.Equal("Verein Sonnenschein e.V.", Deck.tbName.Text)
+        Assert.Equal(Wert("select auto from sysadr where name = 'Verein Sonnenschein e.V.'"), CStr(AdrMerkIndex))
+        Antwort("Ja")
+        Deck.ToolStripButtonAdrLösch.PerformClick()
+        Assert.Equal(0, Anzahl("sysadr", "adrart = 'a'"))
+        Deck.RBEmpfänger.Checked = True
+        Assert.Equal("3 gespeicherte Empfänger", Deck.LBLAdrAnz.Text)
     End Sub
 
     Public Sub J29_VerschiebenKopieren()
@@ -326,6 +395,11 @@ Public Module Szenarien
         Deck.AdrNachVerschiebenToolStripMenuItem.PerformClick()
         Assert.Equal("a", Wert("select adrart from sysadr where name = 'Peter Weber'"))
         Assert.Contains("Verschieben nach 'Absender' erfolgreich!", Meldungen)
+        Assert.Equal("2 gespeicherte Empfänger", Deck.LBLAdrAnz.Text)
+        Assert.DoesNotContain("Peter Weber", Deck.DGVAdressen.Rows.Cast(Of DataGridViewRow).Where(Function(z) z.Visible).Select(Function(z) z.Cells(1).Value.ToString))
+        Deck.RBAbsender.Checked = True
+        Assert.Equal("3 gespeicherte Absender", Deck.LBLAdrAnz.Text)
+        Assert.Contains("Peter Weber", Deck.DGVAdressen.Rows.Cast(Of DataGridViewRow).Where(Function(z) z.Visible).Select(Function(z) z.Cells(1).Value.ToString))
     End Sub
 
     Public Sub J30_Übernahme()
@@ -358,6 +432,26 @@ Public Module Szenarien
         Deck.Cmdlösch.PerformClick()
         Assert.Equal(0, Anzahl("Adressetikett", "name = 'Absenderlogo'"))
         Assert.Null(Feld("Absenderlogo"))
+    End Sub
+
+    Public Sub J30_ÜbernahmeLogo()
+        ' Logo angekreuzt, aber keines gewählt
+        Adresse(Deck.RBAbsender, "Verein Sonnenschein e.V.")
+        Deck.CHKLogo.Checked = True
+        Antwort("OK")
+        Deck.ToolStripButtonAdrÜbern.PerformClick()
+        Assert.Contains("Kein Absenderlogo ausgewählt!", Meldungen)
+        Adresse(Deck.RBAbsender, "Erika Musterfrau")
+        Deck.CHKLogo.Checked = True
+        Deck.RBmitAdresse.Checked = True
+        Deck.ToolStripButtonAdrÜbern.PerformClick()
+        Assert.Equal(1, Anzahl("Adressetikett", "name = 'AbsName' collate binary"))
+    End Sub
+
+    Public Sub Neustart_J30_ÜbernahmeLogo()
+        Adresse(Deck.RBAbsender, "Erika Musterfrau")
+        Assert.Empty(Meldungen)
+        Assert.Equal("2 gespeicherte Absender", Deck.LBLAdrAnz.Text)
     End Sub
 
     Public Sub J31_Logos()
@@ -405,8 +499,13 @@ Public Module Szenarien
         Assert.Equal(New Size(90, 50), Deck.PanelVerw.Controls(1).Size)
         Assert.Equal(Deck.PanelVerw.Controls(0).Left + 95, Deck.PanelVerw.Controls(1).Left)
         Assert.Equal(Color.LightBlue.ToArgb, Deck.PanelVerw.Controls(9).BackColor.ToArgb)
+        ' weniger Etiketten als gespeichert: die Farbe auf die, die die Vorschau zeigt
+        Antwort("Farbe:LightBlue")
+        Deck.CMDBackFarbe.PerformClick()
+        Assert.True(Deck.PanelVerw.Controls.Cast(Of Control).All(Function(c) c.BackColor.ToArgb = Color.LightBlue.ToArgb))
         Deck.optQuer.Checked = True
         Deck.RBRechtsbündig.Checked = True
+        Assert.Equal(297D - 90D, Deck.updrdLinks.Value)
         Deck.RTBDruInf.Text = "Bogen 2 x 5"
         Deck.CMDFormularspeichern.PerformClick()
         Assert.Equal("2|5|10|50|90|0|2|LightBlue", Wert("select inzei || '|' || inspa || '|' || aufklanz || '|' || höhe || '|' || breite || '|' || hoch || '|' || lire || '|' || backcolor from sysetik where etik = 'Adressetikett'"))
@@ -431,9 +530,9 @@ Public Module Szenarien
         Antwort("Text:" & New String("x"c, 30), "OK")
         Deck.NeuesFormularToolStripMenuItem.PerformClick()
         Assert.Contains("Name ist länger als 25 Zeichen!", Meldungen)
-        Antwort("Text:Briefumschlag", "OK")
+        Antwort("Text:briefumschlag", "OK")
         Deck.ToolStripButtonneuForm.PerformClick()
-        Assert.Contains("Der Name 'Briefumschlag' ist schon vergeben!", Meldungen)
+        Assert.Contains("Der Name 'briefumschlag' ist schon vergeben!", Meldungen)
         Assert.Equal(2, Anzahl("sysetik"))
         Antwort("Text:Test_Etikett")
         Deck.ToolStripButtonneuForm.PerformClick()
@@ -466,6 +565,8 @@ Public Module Szenarien
         Assert.DoesNotContain("Test_Etikett", Deck.CBEtiketten.Items.Cast(Of String))
         Assert.DoesNotContain("Test_Etikett", Letzte)
         Assert.NotEqual("Test_Etikett", aktAufkl)
+        Assert.Equal(aktAufkl, Letzte(0))
+        Assert.Equal(Letzte.Where(Function(n) n <> "").Distinct.Count, Letzte.Count(Function(n) n <> ""))
         Assert.Throws(Of Mono.Data.Sqlite.SqliteException)(Function() Wert("select Test_Etikett from sysdruinf"))
     End Sub
 
@@ -532,6 +633,48 @@ Public Module Szenarien
         Quelle.lstTab.SelectedItem = "Leer"
         Assert.Contains("Die Tabelle 'Leer' ist leer!", Meldungen)
         Assert.False(FormIsLoaded("FrmQuelle"))
+        Assert.True(Deck.GBButtons.Enabled)
+        Assert.False(ExcSerie)
+        ' Dateidialog abgebrochen: ohne Serie bleibt das Fenster wie zuvor
+        Antwort("Abbrechen")
+        Deck.ExceltabelleToolStripMenuItem.PerformClick()
+        Assert.True(Deck.GBButtons.Enabled)
+        Assert.False(ExcSerie)
+    End Sub
+
+    ''' <summary>Ein echter Mausklick (xdotool) an diese Stelle des Bildschirms.</summary>
+    Private Sub Klick(ByVal Punkt As Point)
+        Process.Start(New ProcessStartInfo("xdotool", "mousemove " & Punkt.X & " " & Punkt.Y & " click 1") With {.UseShellExecute = False}).WaitForExit()
+    End Sub
+
+    ''' <summary>Abbrechen, mit der Maus geklickt, während ein mit der Maus gewähltes Blatt lädt.</summary>
+    Public Sub J18_AbbruchMitMaus()
+        Dim Datei As String = Path.Combine(Path.GetTempPath, "gross_" & Process.GetCurrentProcess.Id & ".xlsx")
+        Mappe.Schreiben(Datei, New Dictionary(Of String, String()()) From {{"Viele", Enumerable.Range(1, 1000).Select(Function(n) New String() {"Name " & n, "Weg " & n, "Ort " & n}).ToArray}})
+        Dialoge.Dialog = Deck.OpenFileDialog1
+        Antwort("Datei:" & Datei)
+        Deck.ExceltabelleToolStripMenuItem.PerformClick()
+        Dim Q As FrmQuelle = Quelle
+        Dim Blatt As Point = Q.lstTab.PointToScreen(Q.lstTab.GetItemRectangle(0).Location + New Size(5, 5))
+        Dim Fertig As Boolean = False
+        Dim Benutzer As New Threading.Thread(Sub()
+                                                 Klick(Blatt)
+                                                 Do Until CInt(Q.Invoke(Function() Q.Dgv1.Rows.Count)) > 10
+                                                     Threading.Thread.Sleep(100)
+                                                 Loop
+                                                 Klick(CType(Q.Invoke(Function() Global.Etiketten.My.MyProject.Forms.FrmProgress.CMDAbbruch.PointToScreen(New Point(5, 5))), Point))
+                                                 Fertig = True
+                                             End Sub)
+        Benutzer.Start()
+        Dim Bis As Date = Date.Now.AddSeconds(60)
+        Do Until (Fertig And Not FormIsLoaded("FrmProgress")) Or Date.Now > Bis
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+        Assert.Equal("Viele", Q.lstTab.SelectedItem)
+        Assert.InRange(Q.Dgv1.Rows.Count, 11, 999)
+        Assert.Equal("Name 1", Q.Dgv1.Item(2, 0).Value)
+        Assert.False(Abbruch)
     End Sub
 
     Public Sub J19_AccessSerie()
@@ -546,7 +689,7 @@ Public Module Szenarien
         Dialoge.Dialog = Deck.OpenFileDialog1
         Antwort("Datei:" & Datei)
         Deck.AccessDatenbankToolStripMenuItem.PerformClick()
-        Assert.Contains("Kunden", Quelle.lstTab.Items.Cast(Of String))
+        Assert.Equal({"Kunden"}, Quelle.lstTab.Items.Cast(Of String))
         Quelle.lstTab.SelectedItem = "Kunden"
         Assert.Equal(2, Quelle.Dgv1.Rows.Count)
         Assert.Equal("Lindenweg 8", Quelle.Dgv1.Item(3, 1).Value)
@@ -578,9 +721,9 @@ Public Module Szenarien
         Quelle.tbVon.Text = "x"
         Assert.Contains("Falsches Format in 'von'", Meldungen)
         Quelle.tbVon.Text = "2"
-        Quelle.tbBis.Text = "4"
+        Quelle.tbBis.Text = "9"
         Quelle.cmdZeileintr.PerformClick()
-        Assert.Equal("5 Datensätze - 3 ausgewählt", Quelle.lblAnz.Text)
+        Assert.Equal("5 Datensätze - 4 ausgewählt", Quelle.lblAnz.Text)
         Assert.Equal("", Quelle.Dgv1.Item(1, 0).Value)
         Assert.True(Quelle.cmdName.Enabled)
         Quelle.Dgv1.CurrentCell = Quelle.Dgv1.Item(2, 0)
@@ -592,7 +735,7 @@ Public Module Szenarien
         Quelle.CMDWeiter.PerformClick()
         Assert.True(Deck.PanelSerie.Visible)
         Assert.Equal(Color.Red, Deck.PanelEtikett.BackColor)
-        Assert.Equal(3, Deck.HScrollBarSerie.Maximum)
+        Assert.Equal(4, Deck.HScrollBarSerie.Maximum)
         Assert.Equal("Bernd Bauer", Feld("EmpfName").Text)
         Assert.Equal("Birkenweg 2", Feld("EmpfStr").Text)
         Deck.HScrollBarSerie.Value = 3
@@ -717,6 +860,23 @@ Public Module Szenarien
         Assert.Equal("Envelope DL", Umschlag.PrintDocument1.DefaultPageSettings.PaperSize.PaperName)
     End Sub
 
+    ''' <summary>Jeder neue Empfänger wird angeboten, auch nach einem schon bekannten.</summary>
+    Public Sub J15_NeueEmpfänger()
+        Adresse(Deck.RBEmpfänger, "Anna Schmidt")
+        Deck.TabControl1.SelectedIndex = 0
+        BtnArray(0).PerformClick()
+        Deck.CMDDruck.PerformClick()
+        Druck.CMDAbbrechen.PerformClick()
+        Feld("EmpfName").Text = "Yvonne Quendel"
+        Antwort("Ja")
+        Deck.CMDDruck.PerformClick()
+        Assert.Equal({"Empfänger im Adressbuch speichern?"}, Meldungen)
+        Assert.Equal(1, Anzahl("sysadr", "name = 'Yvonne Quendel' and adrart = 'e'"))
+        ' und steht in der Liste
+        Assert.Equal("4 gespeicherte Empfänger", Deck.LBLAdrAnz.Text)
+        Assert.Contains("Yvonne Quendel", Deck.DGVAdressen.Rows.Cast(Of DataGridViewRow).Where(Function(z) z.Visible).Select(Function(z) z.Cells(1).Value.ToString))
+    End Sub
+
     Public Sub J16_Vorschau()
         BtnArray(1).PerformClick()
         Antwort("Abbrechen")
@@ -769,6 +929,7 @@ Public Module Szenarien
         Deck.SerieAbbrechenToolStripMenuItem.PerformClick()
         Assert.False(Deck.PanelSerie.Visible)
         Assert.False(ExcSerie)
+        Assert.True(Deck.chkAlles.Visible)
     End Sub
 
     Public Sub J23_Drucker()
@@ -789,20 +950,53 @@ Public Module Szenarien
         Assert.Equal("A5", aktPapiergröße)
     End Sub
 
+    ''' <summary>Ob in Zeile (ab 0) und Spalte (ab 0) der gedruckten Adressliste etwas steht.</summary>
+    Private Function Listenzelle(ByVal Pdf As String, ByVal Seite As Integer, ByVal Zeile As Integer, ByVal Spalte As Integer) As Boolean
+        Return Bedruckt(Pdf, Seite, (Spalte * 175 + 10) * 0.254F, (80 + 30 * Zeile + 8) * 0.254F, 100 * 0.254F, 14 * 0.254F)
+    End Function
+
     Public Sub J32_Adressliste()
         PdfsMerken()
         Deck.TabControl1.SelectedIndex = 2
         Application.DoEvents()
         Deck.RBEmpfänger.Checked = True
         Dim Läufe As Integer = 0
+        Dim Seitenzahl As Integer = 0
         AddHandler Deck.PrintDocument1.BeginPrint, Sub(s, a) Läufe += 1
+        AddHandler Deck.PrintDocument1.PrintPage, Sub(s, a) Seitenzahl += 1
         Antwort("Abbrechen")
         Deck.DruckvorschauToolStripMenuItem.PerformClick()
         Assert.True(Läufe > 0)
         Läufe = 0
+        Seitenzahl = 0
         Antwort("OK")
         Deck.AdressenAusdruckenToolStripMenuItem.PerformClick()
         Assert.Equal(1, Läufe)
-        Assert.True(Bedruckt(NeuesPdf(), 1, 0, 0, 200, 40))
+        ' eine Seite: Überschrift, Kopfzeile, die drei Empfänger, Seite und Datum
+        Assert.Equal(1, Seitenzahl)
+        Dim Pdf As String = NeuesPdf()
+        Assert.True(Bedruckt(Pdf, 1, 60, 5, 40, 8))
+        Assert.True(Listenzelle(Pdf, 1, -1, 0))
+        Assert.True(Listenzelle(Pdf, 1, 2, 3))
+        Assert.False(Listenzelle(Pdf, 1, 3, 0))
+        Assert.True(Bedruckt(Pdf, 1, 80, 285, 40, 8))
+        ' 40 Empfänger: zwei Seiten, jede Adresse einmal in der Reihenfolge der Liste
+        For n As Integer = 1 To 37
+            Ausführen("insert into sysadr (name, zus, str, ort, adrart) values ('Zora " & n.ToString("00") & "', '" & If(n = 37, "Ende", "") & "', 'Weg', 'Ort', 'e')")
+        Next
+        Deck.DBlesen()
+        Adresse(Deck.RBEmpfänger, "Anna Schmidt")
+        PdfsMerken()
+        Seitenzahl = 0
+        Antwort("OK")
+        Deck.AdressenAusdruckenToolStripMenuItem.PerformClick()
+        Assert.Equal(2, Seitenzahl)
+        Pdf = NeuesPdf()
+        Dim Erste As Integer = Enumerable.Range(0, 36).Count(Function(z) Listenzelle(Pdf, 1, z, 0))
+        Dim Zweite As Integer = Enumerable.Range(0, 36).Count(Function(z) Listenzelle(Pdf, 2, z, 0))
+        Assert.Equal(40, Erste + Zweite)
+        Assert.True(Listenzelle(Pdf, 1, 1, 1))
+        Assert.Equal({Zweite - 1}, Enumerable.Range(0, Zweite + 1).Where(Function(z) Listenzelle(Pdf, 2, z, 1)))
+        Assert.True(Bedruckt(Pdf, 2, 80, 285, 40, 8))
     End Sub
 End Module
