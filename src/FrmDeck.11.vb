@@ -59,7 +59,8 @@ Partial Public Class FrmDeck
                                             xStart += 175
                                         Next j
                                         yStart += 30
-                                        ' Static, so that each page goes on after the last address of the page before.
+                                        ' Static, so that each page goes on after the last address
+                                        ' of the page before.
                                         Static DGVZeileX As Integer 'Zeilenindex, damit nur Zeile der Sollgruppe gedruckt wird.
                                         If iPage = 0 Then DGVZeileX = 0
                                         ' The bound is inclusive, so startRow + rows is printed as
@@ -93,7 +94,8 @@ Partial Public Class FrmDeck
 
                                         'Ende Adressenausdruck.
                                         'die nächsten Zeilen für Objekt. Koordinaten = Links, Abstand = oben
-                                        ' maxHeight is the printable height less the heading and the 30 line reserve.
+                                        ' maxHeight is the printable height less the heading and
+                                        ' the 30 line reserve.
                                         yStart = maxHeight + 30 + 10
                                         rect = New Rectangle(300, yStart, 180, 15)
                                         strf.Alignment = StringAlignment.Center
