@@ -147,7 +147,8 @@ Public Module Szenarien
         Assert.Equal(Wert("select max([index]) from Adressetikett"), Neu.Tag.ToString.Split("*"c)(0))
         Assert.True(Neu.Width > Neu.Height)
         ' gezeigt, wo sie gespeichert ist
-        Assert.Equal(New Point(CInt(CDbl(Wert("select links from Adressetikett where [index] = " & Wert("select max([index]) from Adressetikett"))) / 0.264583333333334 * Zoom), CInt(CDbl(Wert("select oben from Adressetikett where [index] = " & Wert("select max([index]) from Adressetikett"))) / 0.264583333333334 * Zoom)), Neu.Location)
+        Dim Gespeichert() As String = Wert("select links || ' ' || oben from Adressetikett where [index] = (select max([index]) from Adressetikett)").Split(" "c)
+        Assert.Equal(New Point(CInt(CDbl(Gespeichert(0)) / 0.264583333333334 * Zoom), CInt(CDbl(Gespeichert(1)) / 0.264583333333334 * Zoom)), Neu.Location)
         Assert.Equal(Neu.Location, Feld("Linie|").Location)
     End Sub
 
@@ -305,6 +306,11 @@ Public Module Szenarien
         Assert.Contains("Etiketten/Zeile: 3", Deck.RTBinfo.Text)
     End Sub
 
+    ''' <summary>Die Namen, die die Adressliste zeigt.</summary>
+    Private Function Liste() As IEnumerable(Of String)
+        Return Deck.DGVAdressen.Rows.Cast(Of DataGridViewRow).Where(Function(z) z.Visible).Select(Function(z) z.Cells(1).Value.ToString)
+    End Function
+
     ''' <summary>Tab Adressen, Empfänger oder Absender gewählt, die Zeile mit diesem Namen angeklickt.</summary>
     Private Sub Adresse(ByVal Art As RadioButton, ByVal Name As String)
         Deck.TabControl1.SelectedIndex = 2
@@ -396,10 +402,10 @@ Public Module Szenarien
         Assert.Equal("a", Wert("select adrart from sysadr where name = 'Peter Weber'"))
         Assert.Contains("Verschieben nach 'Absender' erfolgreich!", Meldungen)
         Assert.Equal("2 gespeicherte Empfänger", Deck.LBLAdrAnz.Text)
-        Assert.DoesNotContain("Peter Weber", Deck.DGVAdressen.Rows.Cast(Of DataGridViewRow).Where(Function(z) z.Visible).Select(Function(z) z.Cells(1).Value.ToString))
+        Assert.DoesNotContain("Peter Weber", Liste())
         Deck.RBAbsender.Checked = True
         Assert.Equal("3 gespeicherte Absender", Deck.LBLAdrAnz.Text)
-        Assert.Contains("Peter Weber", Deck.DGVAdressen.Rows.Cast(Of DataGridViewRow).Where(Function(z) z.Visible).Select(Function(z) z.Cells(1).Value.ToString))
+        Assert.Contains("Peter Weber", Liste())
     End Sub
 
     Public Sub J30_Übernahme()
@@ -874,7 +880,7 @@ Public Module Szenarien
         Assert.Equal(1, Anzahl("sysadr", "name = 'Yvonne Quendel' and adrart = 'e'"))
         ' und steht in der Liste
         Assert.Equal("4 gespeicherte Empfänger", Deck.LBLAdrAnz.Text)
-        Assert.Contains("Yvonne Quendel", Deck.DGVAdressen.Rows.Cast(Of DataGridViewRow).Where(Function(z) z.Visible).Select(Function(z) z.Cells(1).Value.ToString))
+        Assert.Contains("Yvonne Quendel", Liste())
     End Sub
 
     Public Sub J16_Vorschau()
