@@ -153,7 +153,7 @@ Module Feldeinstellen
     Public Sub Backcolor()
         FrmDeck.ColorDialog1.Color = FrmDeck.CMDBackcolor.BackColor
         If FrmDeck.ColorDialog1.ShowDialog = DialogResult.OK Then
-            FrmDeck.CMDBackcolor.ForeColor = FrmDeck.ColorDialog1.Color
+            FrmDeck.CMDBackcolor.BackColor = FrmDeck.ColorDialog1.Color
             AktControl.BackColor = FrmDeck.ColorDialog1.Color
         End If
         ' This runs even when the dialog is cancelled.

@@ -229,7 +229,8 @@ Partial Public Class FrmDeck
                         ' loads the picture and writes cells 5 and 9 of the current row, so this
                         ' must run after the current row is fixed.
                         LogoListBox.SelectedIndex = i
-                        If DGVAdressen.Rows(DGVAdressen.CurrentRow.Index).Cells(6).Value IsNot Nothing And DGVAdressen.Rows(DGVAdressen.CurrentRow.Index).Cells(7).Value IsNot Nothing Then
+                        ' DBlesen fills the cells with text, so a size missing in the table is "".
+                        If CStr(DGVAdressen.Rows(DGVAdressen.CurrentRow.Index).Cells(6).Value) <> "" And CStr(DGVAdressen.Rows(DGVAdressen.CurrentRow.Index).Cells(7).Value) <> "" Then
                             ' NumericUpDown.Value throws when set outside Minimum..Maximum, so a
                             ' stored size out of range is ignored and the 30 x 15 default stays.
                             If CDec(DGVAdressen.Rows(DGVAdressen.CurrentRow.Index).Cells(6).Value) >= UPDLogoH.Minimum And CDec(DGVAdressen.Rows(DGVAdressen.CurrentRow.Index).Cells(6).Value) <= UPDLogoH.Maximum Then

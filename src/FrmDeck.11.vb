@@ -24,6 +24,7 @@ Partial Public Class FrmDeck
                                     Seite.SetResolution(100, 100)
                                     Dim g As Graphics = Graphics.FromImage(Seite)
                                     g.ScaleTransform(3, 3)
+                                    Dim Streifen As New SolidBrush(Color.FromArgb(116, 229, 229, 229))
                                     rect = New Rectangle(0, yStart, 200, 20)
                                     strf.Alignment = StringAlignment.Near
                                     'Hier wird der kleine Text oben links gedruckt
@@ -49,7 +50,7 @@ Partial Public Class FrmDeck
                                         For j As Integer = 0 To 3 'Hier wird die Kopfzeile gedruckt
                                             rect = New Rectangle(xStart, yStart, 175, 25)
                                             DGVHeaderZelle = DGVAdressen.Columns(j + 1).HeaderCell
-                                            g.FillRectangle(New SolidBrush(Color.LightGray), rect)
+                                            g.FillRectangle(Brushes.LightGray, rect)
                                             g.DrawRectangle(Pens.Black, rect)
                                             If Not DGVHeaderZelle.Value Is Nothing Then
                                                 rect = New Rectangle(xStart, yStart + 3, 175, 18)
@@ -79,7 +80,7 @@ Partial Public Class FrmDeck
                                                         rect = New Rectangle(xStart, yStart, 175, 30)
                                                         ' Only even values of i get the translucent grey
                                                         ' fill (alpha 116), which gives the banded rows.
-                                                        If i Mod 2 = 0 Then g.FillRectangle(New SolidBrush(Color.FromArgb(116, 229, 229, 229)), rect)
+                                                        If i Mod 2 = 0 Then g.FillRectangle(Streifen, rect)
                                                         g.DrawString(DGVZelle.Value.ToString(), fontAdrZell, Brushes.Black, rect, strf)
                                                         xStart += 175
                                                     Next j
@@ -106,6 +107,7 @@ Partial Public Class FrmDeck
                                         strf.Alignment = StringAlignment.Near
                                         g.DrawString("Ausdruck am " & DateTime.Now.ToString("dd.MM.yyyy"), fontSeite, Brushes.Black, rect, strf)
                                         g.Dispose()
+                                        Streifen.Dispose()
                                         e.Graphics.DrawImage(Seite, 0, 0, e.PageBounds.Width, e.PageBounds.Height)
                                         Seite.Dispose()
 
@@ -229,7 +231,8 @@ Partial Public Class FrmDeck
     Private Sub CMDKopier_Click(sender As Object, e As EventArgs) Handles CMDKopier.Click
         Clipboard.Clear()
         row = RTBDruInf.Text
-        Clipboard.SetText(row)
+        ' SetText refuses an empty text; the cleared clipboard stands for it.
+        If row <> "" Then Clipboard.SetText(row)
     End Sub
 
     Private Sub CMDEinfügen_Click(sender As Object, e As EventArgs) Handles CMDEinfügen.Click
@@ -358,19 +361,26 @@ Partial Public Class FrmDeck
         con.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" + aktDB
         cmd.Connection = con
         con.Open()
-        cmd.CommandText = "select * from sysdruinf"
-        reader = cmd.ExecuteReader()
-        ' DruckVorhanden stays False unless a row with the current printer name is found. An empty
-        ' table therefore leads to an insert.
-        While reader.Read
-            If reader.Item("drucker").ToString = DGVDrucker.Item(0, DGVDrucker.CurrentRow.Index).Value.ToString Then
-                DruckVorhanden = True
-                Exit While
-            Else
-                DruckVorhanden = False
-            End If
-        End While
-        reader.Close()
+        Try
+            cmd.CommandText = "select * from sysdruinf"
+            reader = cmd.ExecuteReader()
+            ' DruckVorhanden stays False unless a row with the current printer name is found. An
+            ' empty table therefore leads to an insert. Without a current printer nothing is saved.
+            While reader.Read
+                If reader.Item("drucker").ToString = DGVDrucker.Item(0, DGVDrucker.CurrentRow.Index).Value.ToString Then
+                    DruckVorhanden = True
+                    Exit While
+                Else
+                    DruckVorhanden = False
+                End If
+            End While
+            reader.Close()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message + Environment.NewLine + "Speichern der Druckinfo fehlgeschlagen!")
+            reader.Close()
+            con.Close()
+            Exit Sub
+        End Try
         If DruckVorhanden = False Then
             Try
                 cmd.CommandText = "insert into sysdruinf (drucker) values ('" + Replace(DGVDrucker.Item(0, DGVDrucker.CurrentRow.Index).Value.ToString, "'", "''") + "')"

@@ -193,9 +193,8 @@ Partial Public Class FrmDeck
             reader = cmd.ExecuteReader
             If Not reader.HasRows Then
                 reader.Close()
-                ' Single quotes are doubled so a template name containing an apostrophe stays
-                ' inside the SQL string literal.
-                cmd.CommandText = "insert into sysnutzer ('" & Replace(aktAufkl, "'", "''") & "') values (123)"
+                ' An empty table gets the row with ID 1 that the update below fills.
+                cmd.CommandText = "insert into sysnutzer (ID) values (1)"
                 cmd.ExecuteNonQuery()
             End If
             reader.Close()

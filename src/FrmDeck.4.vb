@@ -123,6 +123,8 @@ Partial Public Class FrmDeck
             .BorderStyle = BorderStyle.FixedSingle
             .AutoSize = False
             .Anchor = AnchorStyles.Left
+            ' The previous background is let go with its file before it is replaced.
+            If .Image IsNot Nothing Then .Image.Dispose()
             .Image = Nothing
             .Width = CInt(aktBreite / 0.264583333333334 * Zoom)
             .Height = CInt(aktHöhe / 0.264583333333334 * Zoom)

@@ -122,7 +122,7 @@ Partial Public Class FrmDeck
                                         .BackColor = Color.White
                                     End If
                                 Else
-                                    .BackColor = Color.Black
+                                    .BackColor = Color.White
                                 End If
                             Catch ex As Exception
                                 MessageBox.Show(ex.Message & Environment.NewLine & "Hintergrundfarbe bei '" & reader("name").ToString & "' fehlerhaft!")
@@ -145,7 +145,6 @@ Partial Public Class FrmDeck
                         End If
                         .BringToFront()
                         If IsInteger(reader("align").ToString) = True Then .TextAlign = CInt(reader("align").ToString)
-                        .BorderStyle = BorderStyle.FixedSingle
                         .AutoSize = False
                         .ShortcutsEnabled = False
                         '-----------------------------------------------------Adressblock einfügen-------------------------------------------------------------
@@ -265,11 +264,13 @@ Partial Public Class FrmDeck
                         End If
 
                         If reader("ausblend").ToString = "1" Then
-                            .Tag = reader("index").ToString + "*" + reader("name").ToString + "*bild*1*" & MerkForeColor & " * " & MerkBackColor & "*" & reader("grafik").ToString
+                            .Tag = reader("index").ToString + "*" + reader("name").ToString + "*bild*1*" & MerkForeColor & "*" & MerkBackColor & "*" & reader("grafik").ToString
                             If File.Exists(Anwendungspfad & "pics\" & reader("grafik").ToString) = True Then
-                                ' Hidden pictures are loaded a second time and shown in greyscale,
-                                ' replacing the image set above.
-                                .Image = GrayScale(Image.FromFile((Anwendungspfad & "pics\" & reader("grafik").ToString).Replace("\", "/")))
+                                ' Hidden pictures are shown in greyscale, replacing the image set
+                                ' above, which is let go with its file.
+                                Dim Farbbild As Image = .Image
+                                .Image = GrayScale(Farbbild)
+                                Farbbild.Dispose()
                             End If
                             .BackColor = SystemColors.Menu
                             .BorderStyle = BorderStyle.None

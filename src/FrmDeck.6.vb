@@ -167,6 +167,8 @@ Partial Public Class FrmDeck
             dragPosH = e.Location.X
             dragPosV = e.Location.Y
             'Durch Ziehen Textposition ändern
+            ' Removed first, so that each click leaves the control with one MouseUp handler.
+            RemoveHandler AktControl.MouseUp, AddressOf CArray_MouseUp
             AddHandler AktControl.MouseUp, AddressOf CArray_MouseUp
         Else
 
@@ -400,12 +402,12 @@ Partial Public Class FrmDeck
                 AktControl.Top = 0
                 EObenPX = 0
             End If
-            If AktControl.Left + AktControl.Width > pbBack.Left + pbBack.Width Then
-                AktControl.Left = pbBack.Left + pbBack.Width - AktControl.Width
+            If AktControl.Left + AktControl.Width > pbBack.Width Then
+                AktControl.Left = pbBack.Width - AktControl.Width
                 ELinksPX = CInt(aktBreite - EBreitePX)
             End If
-            If AktControl.Top + AktControl.Height > pbBack.Top + pbBack.Height Then
-                AktControl.Top = pbBack.Top + pbBack.Height - AktControl.Height
+            If AktControl.Top + AktControl.Height > pbBack.Height Then
+                AktControl.Top = pbBack.Height - AktControl.Height
                 EObenPX = CInt(aktHöhe - EHöhePX)
             End If
 
@@ -461,11 +463,12 @@ Partial Public Class FrmDeck
             cmd.ExecuteNonQuery()
         Catch ex As Exception
             MessageBox.Show(ex.Message & Environment.NewLine & "Textbox speichern fehlgeschlagen!")
+            con.Close()
+            Exit Sub
         End Try
 
         ' The new row is taken to be the one with the largest index, which assumes the index grows
-        ' with every insert. If the insert above failed, this picks up the largest existing index
-        ' instead.
+        ' with every insert.
         prüfIndex = 0
         cmd.CommandText = "Select * from " & aktAufkl
         reader = cmd.ExecuteReader()
@@ -531,6 +534,7 @@ Partial Public Class FrmDeck
             ' toolbox opens. A 400 x 300 pixel image gives 0.75, so the 50 mm wide picture gets a
             ' height of 37.5 mm.
             Verhältnis = bildfile.Image.Height / bildfile.Image.Width
+            bildfile.Image.Dispose()
             Dim BildBreite As Integer = 50
             Dim BildHöhe As Double = Round(50 * Verhältnis, 1)
             ' Format uses the current culture, so the stored text may carry a comma as the decimal
@@ -551,6 +555,9 @@ Partial Public Class FrmDeck
                 cmd.ExecuteNonQuery()
             Catch ex As Exception
                 MessageBox.Show(ex.Message & Environment.NewLine & "Grafik speichern fehlgeschlagen!")
+                cmd.Parameters.Clear()
+                con.Close()
+                Exit Sub
             End Try
             cmd.Parameters.Clear()
 

@@ -98,10 +98,10 @@ Partial Public Class FrmDeck
                 End If
             Loop
             reader.Close()
-            con.Close()
         Catch ex As Exception
             MessageBox.Show(ex.Message & Environment.NewLine & "Linie speichern fehlgeschlagen!")
         End Try
+        con.Close()
 
 
         Linie = New Label
@@ -113,8 +113,9 @@ Partial Public Class FrmDeck
             ' stored breite '1' and höhe '50'.
             .Width = 3.7795275590551087 * Zoom
             .Height = 188.97637795275543 * Zoom
-            ' Placed at the label's top left corner, where it is stored.
-            .Location = New Point(pbBack.Left, pbBack.Top)
+            ' Placed where it is stored: the insert above writes pbBack.Left and pbBack.Top into
+            ' the millimetre columns links and oben.
+            .Location = New Point(CInt(pbBack.Left / 0.264583333333334 * Zoom), CInt(pbBack.Top / 0.264583333333334 * Zoom))
             .BackColor = Color.Black
             .Visible = True
             .BringToFront()
@@ -130,8 +131,8 @@ Partial Public Class FrmDeck
     End Sub
 
     ''' <summary>
-    ''' Adds a horizontal black line, stored as 50 mm wide and 1 mm high, and placed at the label's
-    ''' top left corner.
+    ''' Adds a horizontal black line, stored as 50 mm wide and 1 mm high, and placed where it is
+    ''' stored, as the vertical one.
     ''' </summary>
     Private Sub TBWaag_Click(sender As Object, e As EventArgs) Handles tbWaag.Click
         BacColor = ColorTranslator.ToHtml(Drawing.Color.Black)
@@ -162,7 +163,7 @@ Partial Public Class FrmDeck
             .Name = "Linie--"
             .Width = 188.97637795275543 * Zoom
             .Height = 3.7795275590551087 * Zoom
-            .Location = New Point(pbBack.Left, pbBack.Top)
+            .Location = New Point(CInt(pbBack.Left / 0.264583333333334 * Zoom), CInt(pbBack.Top / 0.264583333333334 * Zoom))
             .BackColor = Color.Black
             .Visible = True
             .BringToFront()
@@ -265,7 +266,7 @@ Partial Public Class FrmDeck
             oben = Math.Round(Top * 0.264583333333334 / Zoom, 1)
             links = Math.Round(Left * 0.264583333333334 / Zoom, 1)
             Try
-                cmd.CommandText = "insert into " & aktAufkl & " (name, art, oben, links, breite, höhe, font, format, forecolor, backcolor, fontsize, align, textinh,ausblend) values ('" & name & "', 'text', '" & oben & "', '" & links & "', '" & Höhe & "', '6', 'Arial', '0', '" & ForColor & "', '" & BacColor & "', '11', '0', '" & legend & "',  '0')"
+                cmd.CommandText = "insert into " & aktAufkl & " (name, art, oben, links, breite, höhe, font, format, forecolor, backcolor, fontsize, align, textinh,ausblend) values ('" & name & "', 'text', '" & oben & "', '" & links & "', '" & Höhe & "', '6', 'Arial', '0', '" & ForColor & "', '" & BacColor & "', '" & Math.Round(Font.Size / Zoom) & "', '0', '" & legend & "',  '0')"
                 cmd.ExecuteNonQuery()
                 prüfIndex = 0
                 cmd.CommandText = "select * from " & aktAufkl
@@ -307,12 +308,12 @@ Partial Public Class FrmDeck
                     AddHandler TBox.MouseMove, AddressOf CArray_MouseMove
                     AddHandler TBox.MouseUp, AddressOf CArray_MouseUp
                 End With
-                ' Steps down 30 px while there is room near the bottom and 15 px after that. This
-                ' step is not scaled by Zoom.
-                If Top < (pbBack.Height - 60) Then
-                    Top += 30
+                ' Steps down 30 px while there is room near the bottom and 15 px after that, both
+                ' at zoom 1, so the steps grow with the boxes.
+                If Top < (pbBack.Height - 60 * Zoom) Then
+                    Top += CInt(30 * Zoom)
                 Else
-                    Top += 15
+                    Top += CInt(15 * Zoom)
                 End If
             Catch ex As Exception
                 ' Rows already inserted for earlier lines stay in the table. The method exits
@@ -377,7 +378,7 @@ Partial Public Class FrmDeck
             oben = Math.Round(Top * 0.264583333333334 / Zoom, 1)
             links = Math.Round(Left * 0.264583333333334 / Zoom, 1)
             Try
-                cmd.CommandText = "insert into " & aktAufkl & " (name, art, oben, links, breite, höhe, font, format, forecolor, backcolor, fontsize, align, textinh,ausblend) values ('" & name & "', 'text', '" & oben & "', '" & links & "', '" & Höhe & "', '6', 'Arial', '0', '" & ForColor & "', '" & BacColor & "', '11', '0', '" & legend & "',  '0')"
+                cmd.CommandText = "insert into " & aktAufkl & " (name, art, oben, links, breite, höhe, font, format, forecolor, backcolor, fontsize, align, textinh,ausblend) values ('" & name & "', 'text', '" & oben & "', '" & links & "', '" & Höhe & "', '6', 'Arial', '0', '" & ForColor & "', '" & BacColor & "', '" & Math.Round(Font.Size / Zoom) & "', '0', '" & legend & "',  '0')"
                 cmd.ExecuteNonQuery()
                 prüfIndex = 0
                 cmd.CommandText = "select * from " & aktAufkl
@@ -401,7 +402,7 @@ Partial Public Class FrmDeck
                     .Font = Font
                     .Location = New Point(Left, Top)
                     .ForeColor = Color.Black
-                    .BackColor = Color.AntiqueWhite
+                    .BackColor = Color.Ivory
                     .Visible = True
                     .BringToFront()
                     .Text = legend

@@ -325,7 +325,7 @@ Partial Public Class FrmDeck
                     ' Only an existing image is turned grey.
                     PBox.Image = GrayScale(PBox.Image)
                 End If
-                PBox.Tag = AktIndex & "*" & AktContrName & "*" & "bild" & "*1**" & PBox.Image.ToString
+                PBox.Tag = AktIndex & "*" & AktContrName & "*" & "bild" & "*1***" & AktGrafik
                 PBox.BorderStyle = BorderStyle.None
                 ToolTip1.SetToolTip(PBox, "ausgeblendet")
             End If
@@ -390,7 +390,7 @@ Partial Public Class FrmDeck
                 TBox = pbBack.Controls(AktContrName)
                 TBox.Text = TBox.Text.Replace("(ausgeblendet)", "")
                 TBox.BorderStyle = BorderStyle.FixedSingle
-                TBox.Tag = prüfIndex & "*" & "Text" & "*" & "text" & "*0*" & MerkForeColor & "*" & MerkBackColor & "*"
+                TBox.Tag = AktIndex & "*" & AktContrName & "*" & "text" & "*0*" & MerkForeColor & "*" & MerkBackColor & "*"
                 TBox.ForeColor = ColorTranslator.FromHtml(MerkForeColor)
                 TBox.BackColor = ColorTranslator.FromHtml(MerkBackColor)
                 ' Or evaluates both sides, so AktContrName needs at least four characters even
@@ -416,9 +416,11 @@ Partial Public Class FrmDeck
                 ' greyscale copy. Image.FromFile keeps the file open until the image is disposed.
                 Dim pbImage As Image = System.Drawing.Image.FromFile((Anwendungspfad & "pics\" & AktGrafik).Replace("\", "/"))
                 PBox = pbBack.Controls(AktContrName)
+                ' The greyscale copy that hiding made is let go.
+                If PBox.Image IsNot Nothing Then PBox.Image.Dispose()
                 PBox.Image = pbImage
                 PBox.Refresh()
-                PBox.Tag = prüfIndex & "*" & AktContrName & "*" & "bild" & "*1**" & AktGrafik
+                PBox.Tag = AktIndex & "*" & AktContrName & "*" & "bild" & "*0***" & AktGrafik
                 PBox.BorderStyle = BorderStyle.FixedSingle
                 ToolTip1.SetToolTip(PBox, PBox.Name)
                 CMDNeuBild.Enabled = True
@@ -429,9 +431,9 @@ Partial Public Class FrmDeck
                 Linie.BackColor = ColorTranslator.FromHtml(MerkBackColor)
                 Linie.BorderStyle = BorderStyle.FixedSingle
                 If Linie.Width > Linie.Height Then
-                    Linie.Tag = prüfIndex & "*" & "Linie--" & "*" & "linie" & "*1**" & MerkBackColor & "*"
+                    Linie.Tag = AktIndex & "*" & "Linie--" & "*" & "linie" & "*0**" & MerkBackColor & "*"
                 Else
-                    Linie.Tag = prüfIndex & "*" & "Linie|" & "*" & "linie" & "*1**" & MerkBackColor & "*"
+                    Linie.Tag = AktIndex & "*" & "Linie|" & "*" & "linie" & "*0**" & MerkBackColor & "*"
                 End If
                 ToolTip1.SetToolTip(Linie, Linie.Name)
                 CmdForecolor.ForeColor = Linie.BackColor
@@ -463,7 +465,10 @@ Partial Public Class FrmDeck
 
             PBox = pbBack.Controls(AktContrName)
             With PBox
-                .Image = AutoSizeImage(Image.FromFile((Anwendungspfad & "pics\" & AktGrafik).Replace("\", "/")), PBox.Width, PBox.Height, False)
+                ' The file is read for the fitted copy only and let go at once.
+                Using Quellbild As Image = Image.FromFile((Anwendungspfad & "pics\" & AktGrafik).Replace("\", "/"))
+                    .Image = AutoSizeImage(Quellbild, PBox.Width, PBox.Height, False)
+                End Using
                 .SizeMode = PictureBoxSizeMode.Zoom
                 .BringToFront()
                 .BorderStyle = BorderStyle.FixedSingle
@@ -538,6 +543,8 @@ Partial Public Class FrmDeck
     End Sub
 
     Private Sub Pbback_MouseUp(sender As Object, e As MouseEventArgs) Handles pbBack.MouseUp
+        ' A timer not yet ticked would start dragging after the button is up.
+        TimerGBBack.Stop()
         DragMe = False
         fiXiert = True
     End Sub

@@ -17,7 +17,7 @@ Partial Public Class FrmDeck
             reader = cmd.ExecuteReader
             i = 0
             Do While reader.Read
-                If reader("papiergröße") IsNot Nothing Then
+                If reader("papiergröße").ToString <> "" Then
                     aktPapiergröße = reader("papiergröße").ToString
                 Else
                     aktPapiergröße = "A4"
@@ -419,8 +419,8 @@ Partial Public Class FrmDeck
         'neuen datensatz in Tabelle Sysetik eintragen
         con.ConnectionString = ("Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & aktDB)
         cmd.Connection = con
-        con.Open()
         Try
+            con.Open()
             Using insertCmd As New OleDbCommand("insert into sysetik (etik, höhe, breite, aufklanz, inzei, inspa, bild, hoch, rdoben, rdlinks, zwspalt, zwzeil, papiergröße, ltztdrucker,
                     backcolor, druckqualität, zoom, lire) values (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)", con)
                 ' OLE DB binds ? parameters by position, not by name, so the Add calls must follow

@@ -150,7 +150,8 @@ Public Class FrmQuelle
             FrmProgress.ProgressBar1.Value = 0
             FrmProgress.Show()
 
-            letzteZeile = 1
+            ' A column A that runs on to the limit keeps 10000.
+            letzteZeile = 10000
             letzteSpalte = 1
 
             ' This finds the last row by walking down column A, up to row 10000. On an empty cell,
@@ -303,6 +304,7 @@ Public Class FrmQuelle
             Catch ex As Exception
                 MessageBox.Show(ex.Message & Environment.NewLine & "Laden der Adressen fehlgeschlagen!")
                 con.Close()
+                Me.Cursor = Cursors.Default
                 Exit Sub
             End Try
         End If
@@ -321,6 +323,7 @@ Public Class FrmQuelle
             lblAnz.Text = Dgv1.RowCount & " Datensätze" & " - " & Dgv1.RowCount & " ausgewählt"
             ausgewählt = Dgv1.RowCount
             cmdAlle.Enabled = False
+            cmdKeine.Enabled = True
         Else
             lblAnz.Text = "0 Datensätze" & " - " & "0 ausgewählt"
             ausgewählt = 0
@@ -446,10 +449,10 @@ Public Class FrmQuelle
         CMDWeiter.Enabled = True
     End Sub
 
-    Private Sub Dgv1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Dgv1.Click
-        ' Only clicks in the mark column toggle a row. ausgewählt is kept in step with the number
-        ' of "X" marks.
-        If Not Dgv1.CurrentCell.ColumnIndex = 1 Then Exit Sub
+    Private Sub Dgv1_Click(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles Dgv1.CellClick
+        ' Only clicks on a cell of the mark column toggle a row, not those on a header or on the
+        ' empty grid. ausgewählt is kept in step with the number of "X" marks.
+        If e.RowIndex < 0 Or e.ColumnIndex <> 1 Then Exit Sub
 
         If Dgv1.Item(1, Dgv1.CurrentRow.Index).Value.ToString = "X" Then
 
@@ -541,6 +544,11 @@ Public Class FrmQuelle
     ''' 0, then switches FrmDeck to series mode.
     ''' </summary>
     Private Sub CMDWeiter_Click(sender As Object, e As EventArgs) Handles CMDWeiter.Click
+        ' A series needs at least one marked row; the scroll bar below starts at 1.
+        If ausgewählt = 0 Then
+            MessageBox.Show("Keine Zeile ausgewählt!", "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
 
         FrmProgress.ProgressBar1.Maximum = Dgv1.Rows.Count - 1
         FrmProgress.ProgressBar1.Minimum = 0

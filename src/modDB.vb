@@ -202,8 +202,8 @@ Module modDB
         cmd.Connection = con
         cmd.CommandText = "select * from " & aktTab
         con.Open()
-        reader = cmd.ExecuteReader()
         Try
+            reader = cmd.ExecuteReader()
             For i = 0 To reader.FieldCount - 1
                 If reader.GetName(i) = aktcol Then
                     vorhanden = True
@@ -216,6 +216,7 @@ Module modDB
                 Return True
             End If
         Catch ex As Exception
+            con.Close()
             Return False
         End Try
         con.Close()
@@ -365,18 +366,15 @@ Module modDB
         ' Reads from prüfDB, not aktDB, like Tableprüf.
         con.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & prüfDB
         cmd.Connection = con
-        cmd.CommandText = "select * from " & aktTab
+        ' Brackets allow table names that contain spaces, as in FrmQuelle's own query.
+        cmd.CommandText = "select * from [" & aktTab & "]"
         con.Open()
-        reader = cmd.ExecuteReader()
         Try
-            While reader.Read
-                For i As Integer = 0 To reader.FieldCount - 1
-                    SpaNam(i) = reader.GetName(i)
-                Next
-                Exit While
-            End While
-            ' Spaltanz takes FieldCount even when the table has no rows, but SpaNam is filled only
-            ' inside the Read loop, so an empty table yields a count with blank names.
+            reader = cmd.ExecuteReader()
+            ' The names come from the reader's columns, so a table without rows has them too.
+            For i As Integer = 0 To reader.FieldCount - 1
+                SpaNam(i) = reader.GetName(i)
+            Next
             Spaltanz = reader.FieldCount
         Catch ex As Exception
             MessageBox.Show(ex.Message & Environment.NewLine & "Die Tabellenspalten von '" & aktTab & "' konnten nicht ausgelesen werden!")

@@ -13,15 +13,15 @@ Public Module Mappe
         Dim n As Integer = 0
         For Each Blatt In Blätter
             n += 1
-            Dim Zeilen As String = ""
+            Dim Zeilen As New Text.StringBuilder
             For z As Integer = 0 To Blatt.Value.Length - 1
-                Zeilen &= "<row r=""" & (z + 1) & """>"
+                Zeilen.Append("<row r=""" & (z + 1) & """>")
                 For s As Integer = 0 To Blatt.Value(z).Length - 1
-                    Zeilen &= "<c r=""" & ChrW(65 + s) & (z + 1) & """ t=""inlineStr""><is><t>" & Blatt.Value(z)(s) & "</t></is></c>"
+                    Zeilen.Append("<c r=""" & ChrW(65 + s) & (z + 1) & """ t=""inlineStr""><is><t>" & Blatt.Value(z)(s) & "</t></is></c>")
                 Next
-                Zeilen &= "</row>"
+                Zeilen.Append("</row>")
             Next
-            Teile("xl/worksheets/sheet" & n & ".xml") = "<worksheet xmlns=""" & Haupt & """><sheetData>" & Zeilen & "</sheetData></worksheet>"
+            Teile("xl/worksheets/sheet" & n & ".xml") = "<worksheet xmlns=""" & Haupt & """><sheetData>" & Zeilen.ToString & "</sheetData></worksheet>"
             Typen &= "<Override PartName=""/xl/worksheets/sheet" & n & ".xml"" ContentType=""application/vnd.openxmlformats-officedocument.spreadsheetml.worksheet+xml""/>"
             Liste &= "<sheet name=""" & Blatt.Key & """ sheetId=""" & n & """ r:id=""rId" & n & """/>"
             Verweise &= "<Relationship Id=""rId" & n & """ Type=""" & Bez & "/worksheet"" Target=""worksheets/sheet" & n & ".xml""/>"

@@ -72,6 +72,8 @@ Public Module Szenarien
     Public Sub J02_Schließen()
         Deck.Width = 1200
         Deck.Height = 800
+        ' auch aus einer leeren sysnutzer wird die Zeile 1
+        Ausführen("delete from sysnutzer")
     End Sub
 
     Public Sub Nachher_J02_Schließen()
@@ -172,6 +174,10 @@ Public Module Szenarien
         Assert.False(Deck.Empfblock.Enabled)
         Assert.Equal(4, Anzahl("Adressetikett", "name in ('EmpfName', 'EmpfZusatz', 'EmpfStr', 'EmpfOrt')"))
         Assert.NotNull(Feld("EmpfStr"))
+        ' bei Zoom 2 untereinander, gespeichert wie gezeigt (6 mm hoch, 8 pt beim kleinen Etikett)
+        Assert.True(Feld("EmpfZusatz").Top >= Feld("EmpfName").Bottom)
+        Assert.True(CDbl(Wert("select oben from Adressetikett where name = 'EmpfZusatz'")) - CDbl(Wert("select oben from Adressetikett where name = 'EmpfName'")) >= 6)
+        Assert.Equal(8.0, CDbl(Wert("select fontsize from Adressetikett where name = 'EmpfName'")))
         Maus(Feld("AbsName"), "MouseDown", MouseButtons.Right, 2, 2)
         Antwort("Ja")
         Deck.Cmdlösch.PerformClick()
@@ -179,6 +185,7 @@ Public Module Szenarien
         Deck.ABlock.PerformClick()
         Assert.False(Deck.ABlock.Enabled)
         Assert.Equal(4, Anzahl("Adressetikett", "name in ('AbsName', 'AbsZusatz', 'AbsStraße', 'AbsOrt')"))
+        Assert.Equal(8.0, CDbl(Wert("select fontsize from Adressetikett where name = 'AbsName'")))
     End Sub
 
     Public Sub J09_Ziehen()
@@ -195,7 +202,17 @@ Public Module Szenarien
         Maus(Empfänger, "MouseDown", MouseButtons.Left, 5, 5)
         Maus(Empfänger, "MouseMove", MouseButtons.Left, 500, 5)
         Maus(Empfänger, "MouseUp", MouseButtons.Left, 500, 5)
-        Assert.Equal(Deck.pbBack.Left + Deck.pbBack.Width - Empfänger.Width, Empfänger.Left)
+        Assert.Equal(Deck.pbBack.Width - Empfänger.Width, Empfänger.Left)
+        ' ein kurzer Klick auf das Etikett: danach folgt es der Maus nicht
+        Dim Etikett As Point = Deck.pbBack.Location
+        Maus(Deck.pbBack, "MouseDown", MouseButtons.Left, 5, 5)
+        Maus(Deck.pbBack, "MouseUp", MouseButtons.Left, 5, 5)
+        For n As Integer = 1 To 10
+            Threading.Thread.Sleep(30)
+            Application.DoEvents()
+        Next
+        Maus(Deck.pbBack, "MouseMove", MouseButtons.None, 25, 15)
+        Assert.Equal(Etikett, Deck.pbBack.Location)
     End Sub
 
     Public Sub J10_Tippen()
@@ -257,6 +274,19 @@ Public Module Szenarien
         Deck.CMDAdrEinf.PerformClick()
         Assert.Equal(2, Deck.TabControl1.SelectedIndex)
         Assert.True(Deck.RBEmpfänger.Checked)
+    End Sub
+
+    ''' <summary>Ein Bild, dessen Datei fehlt, lässt sich ausblenden.</summary>
+    Public Sub J11_BildOhneDatei()
+        File.Delete(Path.Combine(Ordner, "pics", "muster.png"))
+        ' beide Formulare zeigen das Bild
+        Antwort("OK", "OK")
+        Deck.CBEtiketten.SelectedItem = "Briefumschlag"
+        Deck.CBEtiketten.SelectedItem = "Adressetikett"
+        Assert.Contains("Das Bild 'muster.png' ist im Ordner 'pics' nicht vorhanden!", Meldungen)
+        Maus(Feld("Bild (muster.png)"), "MouseDown", MouseButtons.Right, 2, 2)
+        Deck.CMDAusblend.PerformClick()
+        Assert.Equal("1", Wert("select ausblend from Adressetikett where art = 'bild'"))
     End Sub
 
     Public Sub Neustart_J11_Werkzeug()
@@ -336,6 +366,12 @@ Public Module Szenarien
         Assert.Equal("Hauptstraße 1", Deck.tbStr.Text)
         Assert.Equal("firma.png", Deck.LogoListBox.SelectedItem)
         Assert.NotNull(Deck.PBAbsLogo.Image)
+        ' ohne gespeicherte Logogröße gelten 30 x 15
+        Ausführen("update sysadr set grafikh = '', grafikb = '' where name = 'Erika Musterfrau'")
+        Deck.DBlesen()
+        Adresse(Deck.RBAbsender, "Erika Musterfrau")
+        Assert.Equal(15D, Deck.UPDLogoH.Value)
+        Assert.Equal(30D, Deck.UPDLogoB.Value)
     End Sub
 
     Public Sub J27_AdresseSpeichern()
@@ -648,9 +684,31 @@ Public Module Szenarien
         Assert.False(ExcSerie)
     End Sub
 
+    ''' <summary>Spalte A bis über Zeile 10000: es gelten 10000 Zeilen.</summary>
+    Public Sub J18_LangeTabelle()
+        Dim Datei As String = Path.Combine(Path.GetTempPath, "lang_" & Process.GetCurrentProcess.Id & ".xlsx")
+        Mappe.Schreiben(Datei, New Dictionary(Of String, String()()) From {{"Lang", Enumerable.Range(1, 10001).Select(Function(n) New String() {"N" & n}).ToArray}})
+        Dialoge.Dialog = Deck.OpenFileDialog1
+        Antwort("Datei:" & Datei)
+        Deck.ExceltabelleToolStripMenuItem.PerformClick()
+        Auslösen(Global.Etiketten.My.MyProject.Forms.FrmProgress.CMDAbbruch, "Click", EventArgs.Empty)
+        Quelle.lstTab.SelectedItem = "Lang"
+        Assert.Equal(10000, letzteZeile)
+        Assert.Equal("N1", Quelle.Dgv1.Item(2, 0).Value)
+    End Sub
+
     ''' <summary>Ein echter Mausklick (xdotool) an diese Stelle des Bildschirms.</summary>
     Private Sub Klick(ByVal Punkt As Point)
         Process.Start(New ProcessStartInfo("xdotool", "mousemove " & Punkt.X & " " & Punkt.Y & " click 1") With {.UseShellExecute = False}).WaitForExit()
+    End Sub
+
+    ''' <summary>Ein echter Mausklick in die Mitte dieser Fläche des Steuerelements, danach seine Ereignisse.</summary>
+    Private Sub Klicken(ByVal Ziel As Control, ByVal Fläche As Rectangle)
+        Klick(Ziel.PointToScreen(New Point(Fläche.X + Fläche.Width \ 2, Fläche.Y + Fläche.Height \ 2)))
+        For n As Integer = 1 To 10
+            Application.DoEvents()
+            Threading.Thread.Sleep(30)
+        Next
     End Sub
 
     ''' <summary>Abbrechen, mit der Maus geklickt, während ein mit der Maus gewähltes Blatt lädt.</summary>
@@ -688,14 +746,16 @@ Public Module Szenarien
         If File.Exists(Datei) Then File.Delete(Datei)
         Using Verbindung As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & Datei & ";Version=3")
             Verbindung.Open()
-            Using Befehl As New Mono.Data.Sqlite.SqliteCommand("create table Kunden (Name text, Strasse text, Ort text); insert into Kunden values ('Kurt Kunde', 'Kirchweg 9', '99999 Kassel'), ('Lena Lang', 'Lindenweg 8', '88888 Lübeck');", Verbindung)
+            Using Befehl As New Mono.Data.Sqlite.SqliteCommand("create table Kunden (Name text, Strasse text, Ort text); insert into Kunden values ('Kurt Kunde', 'Kirchweg 9', '99999 Kassel'), ('Lena Lang', 'Lindenweg 8', '88888 Lübeck'); create table [Neue Kunden] (Name text, Ort text); insert into [Neue Kunden] values ('Nina Neu', '77777 Neustadt');", Verbindung)
                 Befehl.ExecuteNonQuery()
             End Using
         End Using
         Dialoge.Dialog = Deck.OpenFileDialog1
         Antwort("Datei:" & Datei)
         Deck.AccessDatenbankToolStripMenuItem.PerformClick()
-        Assert.Equal({"Kunden"}, Quelle.lstTab.Items.Cast(Of String))
+        Assert.Equal({"Kunden", "Neue Kunden"}, Quelle.lstTab.Items.Cast(Of String))
+        Quelle.lstTab.SelectedItem = "Neue Kunden"
+        Assert.Equal("77777 Neustadt", Quelle.Dgv1.Item(3, 0).Value)
         Quelle.lstTab.SelectedItem = "Kunden"
         Assert.Equal(2, Quelle.Dgv1.Rows.Count)
         Assert.Equal("Lindenweg 8", Quelle.Dgv1.Item(3, 1).Value)
@@ -716,11 +776,20 @@ Public Module Szenarien
         Assert.Equal("55555 Essen", Quelle.Dgv1.Item(4, 4).Value)
         Assert.True(Quelle.Dgv1.Rows.Cast(Of DataGridViewRow).All(Function(z) z.Cells(1).Value.ToString = "X"))
         Assert.Equal("5 Datensätze - 5 ausgewählt", Quelle.lblAnz.Text)
-        Quelle.Dgv1.CurrentCell = Quelle.Dgv1.Item(1, 0)
-        Auslösen(Quelle.Dgv1, "Click", EventArgs.Empty)
+        Klicken(Quelle.Dgv1, Quelle.Dgv1.GetCellDisplayRectangle(1, 0, True))
+        Assert.Equal("5 Datensätze - 4 ausgewählt", Quelle.lblAnz.Text)
+        ' ein Klick auf einen Spaltenkopf markiert nichts
+        Klicken(Quelle.Dgv1, Quelle.Dgv1.GetCellDisplayRectangle(0, -1, True))
         Assert.Equal("5 Datensätze - 4 ausgewählt", Quelle.lblAnz.Text)
         Quelle.cmdKeine.PerformClick()
         Assert.Equal(0, ausgewählt)
+        ' ohne markierte Zeile keine Serie
+        Quelle.Dgv1.CurrentCell = Quelle.Dgv1.Item(2, 0)
+        Quelle.cmdName.PerformClick()
+        Antwort("OK")
+        Quelle.CMDWeiter.PerformClick()
+        Assert.Contains("Keine Zeile ausgewählt!", Meldungen)
+        Assert.False(Deck.PanelSerie.Visible)
         Quelle.cmdAlle.PerformClick()
         Assert.Equal(5, ausgewählt)
         Antwort("OK")
@@ -952,8 +1021,17 @@ Public Module Szenarien
         Deck.RTBDruInf.Text = ""
         Deck.CMDEinfügen.PerformClick()
         Assert.Equal("Etikettenbogen 3 x 8 einlegen", Deck.RTBDruInf.Text)
+        ' eine leere Druckinfo kopiert: die Zwischenablage ist leer
+        Deck.RTBDruInf.Text = ""
+        Deck.CMDKopier.PerformClick()
+        Assert.Equal("", Clipboard.GetText)
         Deck.CBPapierformat.SelectedItem = "A5"
         Assert.Equal("A5", aktPapiergröße)
+        ' ohne Drucker in der Liste wird die Druckinfo nicht gespeichert, das gemeldet
+        Deck.DGVDrucker.Rows.Clear()
+        Antwort("OK")
+        Deck.CMDFormularspeichern.PerformClick()
+        Assert.Contains(Meldungen, Function(m) m.EndsWith("Speichern der Druckinfo fehlgeschlagen!"))
     End Sub
 
     ''' <summary>Ob in Zeile (ab 0) und Spalte (ab 0) der gedruckten Adressliste etwas steht.</summary>
