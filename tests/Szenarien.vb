@@ -207,10 +207,7 @@ Public Module Szenarien
         Dim Etikett As Point = Deck.pbBack.Location
         Maus(Deck.pbBack, "MouseDown", MouseButtons.Left, 5, 5)
         Maus(Deck.pbBack, "MouseUp", MouseButtons.Left, 5, 5)
-        For n As Integer = 1 To 10
-            Threading.Thread.Sleep(30)
-            Application.DoEvents()
-        Next
+        Abwarten()
         Maus(Deck.pbBack, "MouseMove", MouseButtons.None, 25, 15)
         Assert.Equal(Etikett, Deck.pbBack.Location)
     End Sub
@@ -705,9 +702,14 @@ Public Module Szenarien
     ''' <summary>Ein echter Mausklick in die Mitte dieser Fläche des Steuerelements, danach seine Ereignisse.</summary>
     Private Sub Klicken(ByVal Ziel As Control, ByVal Fläche As Rectangle)
         Klick(Ziel.PointToScreen(New Point(Fläche.X + Fläche.Width \ 2, Fläche.Y + Fläche.Height \ 2)))
+        Abwarten()
+    End Sub
+
+    ''' <summary>Lässt das Programm gut 300 ms lang seine Ereignisse abarbeiten (Mausklicks, Zeitgeber).</summary>
+    Private Sub Abwarten()
         For n As Integer = 1 To 10
-            Application.DoEvents()
             Threading.Thread.Sleep(30)
+            Application.DoEvents()
         Next
     End Sub
 
