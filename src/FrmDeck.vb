@@ -1,3 +1,5 @@
+Imports System.Data.Odbc
+
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Public Class FrmDeck
     Inherits System.Windows.Forms.Form
