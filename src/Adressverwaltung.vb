@@ -50,8 +50,8 @@ Module Adressverwaltung
                     TBox = FrmDeck.pbBack.Controls("AbsName")
                     AktControl = FrmDeck.pbBack.Controls("AbsName")
                     AktContrName = "AbsName"
-                    Dim aktLabel() As String = AbsenderInhalt(0).Split("*")
-                    AktIndex = aktLabel(0)
+                    Dim Tagsplit1() As String = AbsenderInhalt(0).Split("*")
+                    AktIndex = Tagsplit1(0)
                     AktAusgeblendet = "1"
                     FrmDeck.ToolTip1.SetToolTip(TBox, "ausgeblendet")
                     TBox.BackColor = Color.LightGray
@@ -68,8 +68,8 @@ Module Adressverwaltung
                     TBox = FrmDeck.pbBack.Controls("AbsZusatz")
                     AktControl = FrmDeck.pbBack.Controls("AbsZusatz")
                     AktContrName = "AbsZusatz"
-                    Dim aktLabe2() As String = AbsenderInhalt(1).Split("*")
-                    AktIndex = aktLabe2(0)
+                    Dim Tagsplit2() As String = AbsenderInhalt(1).Split("*")
+                    AktIndex = Tagsplit2(0)
                     AktAusgeblendet = "0"
                     ' AbsZusatz takes its Top from AbslogoUnten. AbsStraße and AbsOrt each take
                     ' the bottom of the field above plus 2 px, so these three blocks must stay in
@@ -83,8 +83,8 @@ Module Adressverwaltung
                     TBox = FrmDeck.pbBack.Controls("AbsStraße")
                     AktControl = FrmDeck.pbBack.Controls("AbsStraße")
                     AktContrName = "AbsStraße"
-                    Dim aktLabe3() As String = AbsenderInhalt(2).Split("*")
-                    AktIndex = aktLabe3(0)
+                    Dim Tagsplit3() As String = AbsenderInhalt(2).Split("*")
+                    AktIndex = Tagsplit3(0)
                     AktAusgeblendet = "0"
                     TBox.Top = FrmDeck.pbBack.Controls("AbsZusatz").Top + FrmDeck.pbBack.Controls("AbsZusatz").Height + 2
                     TBox.Left = 26.45669291338576 * Zoom
@@ -96,8 +96,8 @@ Module Adressverwaltung
                     TBox = FrmDeck.pbBack.Controls("AbsOrt")
                     AktControl = FrmDeck.pbBack.Controls("AbsOrt")
                     AktContrName = "AbsOrt"
-                    Dim aktLabe4() As String = AbsenderInhalt(3).Split("*")
-                    AktIndex = aktLabe4(0)
+                    Dim Tagsplit4() As String = AbsenderInhalt(3).Split("*")
+                    AktIndex = Tagsplit4(0)
                     AktAusgeblendet = "0"
                     TBox.Top = FrmDeck.pbBack.Controls("AbsStraße").Top + FrmDeck.pbBack.Controls("AbsStraße").Height + 2
                     TBox.Left = 26.45669291338576 * Zoom
@@ -142,8 +142,8 @@ Module Adressverwaltung
                 TBox = FrmDeck.pbBack.Controls("AbsName")
                 AktControl = FrmDeck.pbBack.Controls("AbsName")
                 AktContrName = "AbsName"
-                Dim aktLabel() As String = AbsenderInhalt(0).Split("*")
-                AktIndex = aktLabel(0)
+                Dim Tagsplit1() As String = AbsenderInhalt(0).Split("*")
+                AktIndex = Tagsplit1(0)
                 AktAusgeblendet = "0"
                 ' Grid columns: 1 name, 2 zus, 3 str, 4 ort, then 5–10 logo, grafikh, grafikb,
                 ' adrart, logoverw, mittext. A current grid row is required.
@@ -159,8 +159,8 @@ Module Adressverwaltung
                 TBox = FrmDeck.pbBack.Controls("AbsZusatz")
                 AktControl = FrmDeck.pbBack.Controls("AbsZusatz")
                 AktContrName = "AbsZusatz"
-                Dim aktLabe2() As String = AbsenderInhalt(1).Split("*")
-                AktIndex = aktLabe2(0)
+                Dim Tagsplit2() As String = AbsenderInhalt(1).Split("*")
+                AktIndex = Tagsplit2(0)
                 AktAusgeblendet = "0"
                 TBox.Text = FrmDeck.DGVAdressen.Item(2, FrmDeck.DGVAdressen.CurrentRow.Index).Value.ToString
                 TBox.BackColor = Color.Ivory
@@ -171,8 +171,8 @@ Module Adressverwaltung
                 TBox = FrmDeck.pbBack.Controls("AbsStraße")
                 AktControl = FrmDeck.pbBack.Controls("AbsStraße")
                 AktContrName = "AbsStraße"
-                Dim aktLabe3() As String = AbsenderInhalt(2).Split("*")
-                AktIndex = aktLabe3(0)
+                Dim Tagsplit3() As String = AbsenderInhalt(2).Split("*")
+                AktIndex = Tagsplit3(0)
                 AktAusgeblendet = "0"
                 TBox.Text = FrmDeck.DGVAdressen.Item(3, FrmDeck.DGVAdressen.CurrentRow.Index).Value.ToString
                 TBox.BackColor = Color.Ivory
@@ -183,8 +183,8 @@ Module Adressverwaltung
                 TBox = FrmDeck.pbBack.Controls("AbsOrt")
                 AktControl = FrmDeck.pbBack.Controls("AbsOrt")
                 AktContrName = "AbsOrt"
-                Dim aktLabe4() As String = AbsenderInhalt(3).Split("*")
-                AktIndex = aktLabe4(0)
+                Dim Tagsplit4() As String = AbsenderInhalt(3).Split("*")
+                AktIndex = Tagsplit4(0)
                 AktAusgeblendet = "0"
                 TBox.Text = FrmDeck.DGVAdressen.Item(4, FrmDeck.DGVAdressen.CurrentRow.Index).Value.ToString
                 TBox.BackColor = Color.Ivory
@@ -215,8 +215,8 @@ Module Adressverwaltung
             AktContrName = "EmpfName"
             ' Each recipient field must carry a Tag here. The part before the first "*" becomes
             ' AktIndex.
-            Dim aktLabe1() As String = TBox.Tag.ToString.Split("*")
-            AktIndex = aktLabe1(0)
+            Dim Tagsplit1() As String = TBox.Tag.ToString.Split("*")
+            AktIndex = Tagsplit1(0)
             AktAusgeblendet = "0"
             TBox.Text = FrmDeck.DGVAdressen.Item(1, FrmDeck.DGVAdressen.CurrentRow.Index).Value.ToString
             TBox.BackColor = Color.Ivory
@@ -227,8 +227,8 @@ Module Adressverwaltung
             TBox = FrmDeck.pbBack.Controls("EmpfZusatz")
             AktControl = FrmDeck.pbBack.Controls("EmpfZusatz")
             AktContrName = "EmpfZusatz"
-            Dim aktLabe2() As String = TBox.Tag.ToString.Split("*")
-            AktIndex = aktLabe2(0)
+            Dim Tagsplit2() As String = TBox.Tag.ToString.Split("*")
+            AktIndex = Tagsplit2(0)
             AktAusgeblendet = "0"
             TBox.Text = FrmDeck.DGVAdressen.Item(2, FrmDeck.DGVAdressen.CurrentRow.Index).Value.ToString
             TBox.BackColor = Color.Ivory
@@ -239,8 +239,8 @@ Module Adressverwaltung
             TBox = FrmDeck.pbBack.Controls("EmpfStr")
             AktControl = FrmDeck.pbBack.Controls("EmpfStr")
             AktContrName = "EmpfStr"
-            Dim aktLabe3() As String = TBox.Tag.ToString.Split("*")
-            AktIndex = aktLabe3(0)
+            Dim Tagsplit3() As String = TBox.Tag.ToString.Split("*")
+            AktIndex = Tagsplit3(0)
             AktAusgeblendet = "0"
             TBox.Text = FrmDeck.DGVAdressen.Item(3, FrmDeck.DGVAdressen.CurrentRow.Index).Value.ToString
             TBox.BackColor = Color.Ivory
@@ -252,8 +252,8 @@ Module Adressverwaltung
             AktContrName = "EmpfOrt"
 
 
-            Dim aktLabe4() As String = TBox.Tag.ToString.Split("*")
-            AktIndex = aktLabe4(0)
+            Dim Tagsplit4() As String = TBox.Tag.ToString.Split("*")
+            AktIndex = Tagsplit4(0)
             AktAusgeblendet = "0"
 
             TBox.Text = FrmDeck.DGVAdressen.Item(4, FrmDeck.DGVAdressen.CurrentRow.Index).Value.ToString

@@ -86,9 +86,7 @@ Partial Public Class FrmDeck
     End Sub
     Public Sub DBlesen()
         'ohne Rückgabewert
-        Dim i As Exception
         Dim AllFiles() As String
-        Dim line As String
         Dim shortline As String
         DGVAdressen.Rows.Clear()
         DGVAdressen.Columns(1).Width = 250
@@ -111,8 +109,8 @@ Partial Public Class FrmDeck
             Loop
             reader.Close()
             con.Close()
-        Catch i
-            MessageBox.Show(i.Message & Environment.NewLine & "Laden der Adressen fehlgeschlagen!")
+        Catch ex As Exception
+            MessageBox.Show(ex.Message & Environment.NewLine & "Laden der Adressen fehlgeschlagen!")
             con.Close()
             Exit Sub
         End Try
@@ -120,10 +118,9 @@ Partial Public Class FrmDeck
         LogoListBox.Items.Clear()
         AllFiles = Directory.GetFiles(Anwendungspfad & "Logos\")
         For Each s As String In AllFiles
-            line = s
             ' Keeps only the file name after the last backslash; it must equal the logo cell value
             ' exactly for the selection in the cell click handler.
-            shortline = line.Substring(line.LastIndexOfAny("\/".ToCharArray) + 1, line.Length - line.LastIndexOfAny("\/".ToCharArray) - 1)
+            shortline = s.Substring(s.LastIndexOfAny("\/".ToCharArray) + 1, s.Length - s.LastIndexOfAny("\/".ToCharArray) - 1)
             ' Skips the Windows thumbnail cache file that Explorer may create in picture folders.
             If shortline.Contains("Thumbs") = False Then
                 LogoListBox.Items.Add(shortline)
@@ -141,12 +138,12 @@ Partial Public Class FrmDeck
             ' EmpfZahl counts the visible recipients for the count label.
             EmpfZahl = 0
             AdrArt = "e"
-            For wW = 0 To DGVAdressen.Rows.Count - 1
-                If DGVAdressen.Rows(wW).Cells(8).Value.ToString = "e" Then
-                    DGVAdressen.Rows(wW).Visible = True
+            For zeile = 0 To DGVAdressen.Rows.Count - 1
+                If DGVAdressen.Rows(zeile).Cells(8).Value.ToString = "e" Then
+                    DGVAdressen.Rows(zeile).Visible = True
                     EmpfZahl = EmpfZahl + 1
                 Else
-                    DGVAdressen.Rows(wW).Visible = False
+                    DGVAdressen.Rows(zeile).Visible = False
                 End If
             Next
             ' Sorting by name and running the cell click handler fills the form with the first
@@ -173,12 +170,12 @@ Partial Public Class FrmDeck
             ' AbsZahl counts the visible senders for the count label.
             AbsZahl = 0
             AdrArt = "a"
-            For wW = 0 To DGVAdressen.Rows.Count - 1
-                If DGVAdressen.Rows(wW).Cells(8).Value.ToString = "a" Then
-                    DGVAdressen.Rows(wW).Visible = True
+            For zeile = 0 To DGVAdressen.Rows.Count - 1
+                If DGVAdressen.Rows(zeile).Cells(8).Value.ToString = "a" Then
+                    DGVAdressen.Rows(zeile).Visible = True
                     AbsZahl = AbsZahl + 1
                 Else
-                    DGVAdressen.Rows(wW).Visible = False
+                    DGVAdressen.Rows(zeile).Visible = False
                 End If
             Next
             If DGVAdressen.Rows.GetRowCount(DataGridViewElementStates.Visible) > 0 Then

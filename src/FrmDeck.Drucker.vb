@@ -35,7 +35,7 @@ Partial Public Class FrmDeck
 
 #Region "Drucker auswählen"
     Private Sub DGVDrucker_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DGVDrucker.CellClick
-        Dim i As Boolean
+        Dim gefunden As Boolean
         Cursor = Cursors.WaitCursor
         ' The printer name comes from column 0 of the clicked row and must be set on
         ' PrintDocument1 before PaperSizes is enumerated, so the sizes listed belong to this
@@ -114,15 +114,15 @@ Partial Public Class FrmDeck
         For p As Integer = 0 To CBPapierformat.Items.Count - 1
             If CBPapierformat.Items(p).ToString = aktPapiergröße Then
                 CBPapierformat.SelectedIndex = p
-                i = True
+                gefunden = True
                 Exit For
             End If
         Next
-        If i = False Then
+        If gefunden = False Then
             MessageBox.Show("Keine Papiergröße ausgewählt!", "Fehler!", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End If
         ' The flag is reused, so it must be cleared before the quality search.
-        i = False
+        gefunden = False
         ' Druckqualität aus DB auswählen
         CBDruckqualität.Text = ""
         CBDruckqualität.BackColor = Color.Red
@@ -130,11 +130,11 @@ Partial Public Class FrmDeck
             ' Stored qualities must match the Kind enum names added above.
             If CBDruckqualität.Items(d).ToString = aktDruckqualität Then
                 CBDruckqualität.SelectedIndex = d
-                i = True
+                gefunden = True
                 Exit For
             End If
         Next
-        If i = False Then
+        If gefunden = False Then
             MessageBox.Show("Keine Druckqualität ausgewählt!", "Fehler!", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End If
         If Formular_geladen = True Then

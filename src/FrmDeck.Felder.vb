@@ -4,7 +4,6 @@ Partial Public Class FrmDeck
     Inherits System.Windows.Forms.Form
 
     Sub Felder_einfügen()
-        Dim Pbindex As Integer
         ' Walk backwards so RemoveAt does not shift entries not yet visited. Every leftover hint
         ' from an earlier load is removed before the menu is rebuilt after the loop.
         For i As Integer = (SerieToolStripMenuItem1.DropDownItems.Count - 1) To 0 Step -1
@@ -77,12 +76,10 @@ Partial Public Class FrmDeck
                     If fs = 0 Then fs = 6
                     fs = fs * CSng(aktZoom)
                     Dim f As System.Drawing.FontStyle
-                    f = Nothing
                     ' The stored number is cast straight to FontStyle flags (Bold 1, Italic 2,
                     ' Underline 4, Strikeout 8), so 3 means bold italic.
                     f = CInt(reader("format").ToString)
-                    Dim svar3 As String = reader("font").ToString
-                    Dim neue_schrift As New Drawing.Font(svar3, fs, f)
+                    Dim neue_schrift As New Drawing.Font(reader("font").ToString, fs, f)
                     With TBox
                         .Parent = pbBack
                         .Parent.Controls.Add(TBox)
@@ -286,7 +283,6 @@ Partial Public Class FrmDeck
                         AddHandler PBox.MouseUp, AddressOf CArray_MouseUp
                     End With
 
-                    Pbindex += 1
                 Catch ex As Exception
                     MessageBox.Show(ex.Message & Environment.NewLine & "Grafiken für '" & aktAufkl & "' einlesen fehlgeschlagen!", "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End Try

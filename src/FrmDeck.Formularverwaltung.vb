@@ -67,13 +67,11 @@ Partial Public Class FrmDeck
         Me.lstBilder.Items.Add("ohne Bild")
         Dim lauf As String = Anwendungspfad & "\Daten\hintergr"
         For Each foundFile As String In My.Computer.FileSystem.GetFiles(lauf)
-            Dim hName As String
             Dim Poslm As Integer
-            hName = foundFile
-            Poslm = hName.LastIndexOfAny("\/".ToCharArray)
+            Poslm = foundFile.LastIndexOfAny("\/".ToCharArray)
             ' Only the file name after the last backslash is listed, and the folder is added back
             ' when an entry is chosen.
-            Me.lstBilder.Items.Add(hName.Replace(hName.Substring(0, Poslm + 1), ""))
+            Me.lstBilder.Items.Add(foundFile.Replace(foundFile.Substring(0, Poslm + 1), ""))
         Next
     End Sub
 
@@ -138,19 +136,19 @@ Partial Public Class FrmDeck
         'rechten rand oben wurde geändert, Offset für alle Etiketten übernehmen
         If Formular_geladen = False Then Exit Sub
 
-        Dim aktdelto As Single
+        Dim aktDelta As Single
         ' All labels move by the difference between the new margin and the current Top of label 0,
         ' which keeps their relative layout. Example: Top 10 and a new margin of 15 move every
         ' label down 5.
         If updrdOben.Value >= AnzArray(0).Top Then
-            aktdelto = updrdOben.Value - AnzArray(0).Top
+            aktDelta = updrdOben.Value - AnzArray(0).Top
             For i As Integer = 0 To CInt(lblanzBlatt.Text) - 1
-                AnzArray(i).Top += CInt(aktdelto)
+                AnzArray(i).Top += CInt(aktDelta)
             Next
         Else
-            aktdelto = AnzArray(0).Top - updrdOben.Value
+            aktDelta = AnzArray(0).Top - updrdOben.Value
             For i As Integer = 0 To CInt(lblanzBlatt.Text) - 1
-                AnzArray(i).Top -= CInt(aktdelto)
+                AnzArray(i).Top -= CInt(aktDelta)
             Next
         End If
 
@@ -165,16 +163,16 @@ Partial Public Class FrmDeck
         'rechten rand links wurde geändert, Offset für alle Etiketten übernehmen
         If Formular_geladen = False Then Exit Sub
 
-        Dim aktdelto As Single
+        Dim aktDelta As Single
         If updrdLinks.Value >= AnzArray(0).Left Then
-            aktdelto = updrdLinks.Value - AnzArray(0).Left
+            aktDelta = updrdLinks.Value - AnzArray(0).Left
             For i As Integer = 0 To CInt(lblanzBlatt.Text) - 1
-                AnzArray(i).Left += CInt(aktdelto)
+                AnzArray(i).Left += CInt(aktDelta)
             Next
         Else
-            aktdelto = AnzArray(0).Left - updrdLinks.Value
+            aktDelta = AnzArray(0).Left - updrdLinks.Value
             For i As Integer = 0 To CInt(lblanzBlatt.Text) - 1
-                AnzArray(i).Left -= CInt(aktdelto)
+                AnzArray(i).Left -= CInt(aktDelta)
             Next
         End If
 

@@ -20,13 +20,13 @@ Partial Public Class FrmDeck
         Formbreite = Me.Width
         Nutzerspeichern()
         NewFilename = Anwendungspfad & "Daten\neuDB.accdb"
-        Dim OldWorkBook As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & aktDB & " ;"
-        Dim NewWorkBook As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & NewFilename & " ;"
-        Dim objScopeOfWork As JRO.JetEngine = New JRO.JetEngine
+        Dim AlteVerbindung As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & aktDB & " ;"
+        Dim NeueVerbindung As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & NewFilename & " ;"
+        Dim Jet As JRO.JetEngine = New JRO.JetEngine
 
         ' JRO writes the compacted copy to a new file and fails if that file already exists, so
         ' neuDB.accdb must not be left behind between runs.
-        objScopeOfWork.CompactDatabase(OldWorkBook, NewWorkBook)
+        Jet.CompactDatabase(AlteVerbindung, NeueVerbindung)
 
         ' aktDB is replaced only when the compacted copy was written; otherwise the original file
         ' stays as it was.

@@ -414,11 +414,11 @@ Partial Public Class FrmDeck
             If AktArt = "bild" Then
                 ' The picture is reloaded from the pics folder because hiding replaced it with a
                 ' greyscale copy. Image.FromFile keeps the file open until the image is disposed.
-                Dim pbImage As Image = System.Drawing.Image.FromFile((Anwendungspfad & "pics\" & AktGrafik).Replace("\", "/"))
+                Dim Originalbild As Image = System.Drawing.Image.FromFile((Anwendungspfad & "pics\" & AktGrafik).Replace("\", "/"))
                 PBox = pbBack.Controls(AktContrName)
                 ' The greyscale copy that hiding made is let go.
                 If PBox.Image IsNot Nothing Then PBox.Image.Dispose()
-                PBox.Image = pbImage
+                PBox.Image = Originalbild
                 PBox.Refresh()
                 PBox.Tag = AktIndex & "*" & AktContrName & "*" & "bild" & "*0***" & AktGrafik
                 PBox.BorderStyle = BorderStyle.FixedSingle

@@ -120,7 +120,7 @@ Public Class FrmQuelle
         lblAnz.Text = "0 Datensätze"
         lblAnz.Refresh()
 
-        Dim T As String = lstTab.SelectedItem.ToString
+        Dim Tabelle As String = lstTab.SelectedItem.ToString
 
         ' Column 0 holds the running number and column 1 the "X" mark. Data always starts at
         ' column 2.
@@ -141,7 +141,7 @@ Public Class FrmQuelle
             xlWorkBooks = xlApp.Workbooks
             xlWorkBook = xlWorkBooks.Open(xlFile)
 
-            xlWorkSheet = xlWorkBook.Sheets(T)
+            xlWorkSheet = xlWorkBook.Sheets(Tabelle)
 
             FrmProgress.lblTitel.Text = "Excel - Datenbank einlesen"
             FrmProgress.lblMeldung.Text = "Zeilen- und Spaltenzahl ermitteln ..." & Chr(13) & Chr(10) & "Bitte einen Moment Geduld."
@@ -267,7 +267,7 @@ Public Class FrmQuelle
         End If
         If AccSerie Then
             prüfDB = Quelle
-            aktTab = T
+            aktTab = Tabelle
             Spaltennamen_auslesen()
             For x = 0 To Spaltanz - 1
                 Dgv1.Columns.Add("", "")
@@ -275,7 +275,7 @@ Public Class FrmQuelle
             con.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & Quelle
             cmd.Connection = con
             ' Brackets allow table names that contain spaces.
-            cmd.CommandText = "select * from [" & T & "]"
+            cmd.CommandText = "select * from [" & Tabelle & "]"
             Try
 
                 con.Open()

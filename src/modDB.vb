@@ -13,7 +13,6 @@ Module modDB
         SConn = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & aktDB
         oConn = New ADODB.Connection
         oConn.Open(SConn)
-        Dim oIndex As ADOX.Index
         Dim oCatalog As New ADOX.Catalog()
         oCatalog.ActiveConnection = oConn
         '... Anlegen einer Tabelle in der Datenbank
@@ -187,7 +186,6 @@ Module modDB
         ' Nothing is written to the database until this append, so every column and the
         ' primary-key index must be added to oTable before it.
         oCatalog.Tables.Append(oTable)
-        oIndex = Nothing
         oConn.Close()
         oTable = Nothing
         oCatalog = Nothing
@@ -230,7 +228,6 @@ Module modDB
         SConn = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & aktDB
         oConn = New ADODB.Connection
         oConn.Open(SConn)
-        Dim oIndex As ADOX.Index
         Dim oCatalog As New ADOX.Catalog
         oCatalog.ActiveConnection = oConn
         oTable = oCatalog.Tables.Item(aktTab)
@@ -245,13 +242,11 @@ Module modDB
         End With
         Try
             oTable.Columns.Append(column, ADOX.DataTypeEnum.adVarWChar, 0)
-            oIndex = Nothing
             oTable = Nothing
             oCatalog = Nothing
             oConn.Close()
             Return True
         Catch ex As Exception
-            oIndex = Nothing
             oTable = Nothing
             oCatalog = Nothing
             oConn.Close()
@@ -266,20 +261,16 @@ Module modDB
         SConn = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & aktDB
         oConn = New ADODB.Connection
         oConn.Open(SConn)
-        Dim oIndex As ADOX.Index
         Dim oCatalog As New ADOX.Catalog
         oCatalog.ActiveConnection = oConn
         oTable = oCatalog.Tables.Item(aktTab)
         'Spalte löschen
-        column = New ADOX.Column
-        column.Name = aktCol
         Try
             oTable.Columns.Delete(aktCol)
         Catch ex As Exception
             MessageBox.Show(ex.Message & Environment.NewLine & "Spalte '" & aktCol & "' in der Tabelle '" & aktTab & "' löschen fehlgeschlagen! Vorgang wird, wenn möglich, fortgesetzt.")
             Fehler = True
         End Try
-        oIndex = Nothing
         oConn.Close()
         oTable = Nothing
         oCatalog = Nothing
@@ -290,7 +281,6 @@ Module modDB
     ''' </summary>
     Public Sub Tableprüf()
         bSkipSystemTables = True
-        Dim tablebuffer As New ArrayList
         Dim oConn As OleDbConnection = Nothing
         ' Clears every slot first so that TableExists cannot match a name left over from an
         ' earlier database.
@@ -336,7 +326,6 @@ Module modDB
     ''' </summary>
     Public Function Tablekop(ByVal koptab As String) As Boolean
         bSkipSystemTables = True
-        Dim tablebuffer As New ArrayList
         Dim oConn As OleDbConnection = Nothing
         Try
             SConn = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & aktDB
