@@ -57,10 +57,9 @@ Module Adressverwaltung
                     TBox.BackColor = Color.LightGray
                     TBox.ForeColor = Color.Gray
                     TBox.BorderStyle = BorderStyle.None
-                    ' Offsets scale with Zoom. 37.795275590551086 equals 96 / 2.54, and the
-                    ' 26.456… used below is 0.7 times that. At Zoom 1.5 the left edges come to
-                    ' about 56.7 px and 39.7 px.
-                    TBox.Left = 37.795275590551086 * Zoom
+                    ' Offsets of 10 mm and, below, 7 mm scale with Zoom. At Zoom 1.5 the left
+                    ' edges come to about 56.7 px and 39.7 px.
+                    TBox.Left = 10 / 0.264583333333334 * Zoom
                     ' TBox, AktControl, AktContrName, AktIndex and AktAusgeblendet are all
                     ' reassigned for each field before FeldeigenschaftenSpeichern runs. If you
                     ' move a field, move its whole block.
@@ -75,7 +74,7 @@ Module Adressverwaltung
                     ' the bottom of the field above plus 2 px, so these three blocks must stay in
                     ' this order.
                     TBox.Top = AbslogoUnten + 2
-                    TBox.Left = 26.45669291338576 * Zoom
+                    TBox.Left = 7 / 0.264583333333334 * Zoom
                     TBox.Text = FrmDeck.DGVAdressen.Item(2, FrmDeck.DGVAdressen.CurrentRow.Index).Value.ToString
                     TBox.BackColor = Color.Ivory
                     TBox.ForeColor = Color.Black
@@ -87,7 +86,7 @@ Module Adressverwaltung
                     AktIndex = Tagsplit3(0)
                     AktAusgeblendet = "0"
                     TBox.Top = FrmDeck.pbBack.Controls("AbsZusatz").Top + FrmDeck.pbBack.Controls("AbsZusatz").Height + 2
-                    TBox.Left = 26.45669291338576 * Zoom
+                    TBox.Left = 7 / 0.264583333333334 * Zoom
                     TBox.Text = FrmDeck.DGVAdressen.Item(3, FrmDeck.DGVAdressen.CurrentRow.Index).Value.ToString
                     TBox.BackColor = Color.Ivory
                     TBox.ForeColor = Color.Black
@@ -100,7 +99,7 @@ Module Adressverwaltung
                     AktIndex = Tagsplit4(0)
                     AktAusgeblendet = "0"
                     TBox.Top = FrmDeck.pbBack.Controls("AbsStraße").Top + FrmDeck.pbBack.Controls("AbsStraße").Height + 2
-                    TBox.Left = 26.45669291338576 * Zoom
+                    TBox.Left = 7 / 0.264583333333334 * Zoom
                     TBox.Text = FrmDeck.DGVAdressen.Item(4, FrmDeck.DGVAdressen.CurrentRow.Index).Value.ToString
                     TBox.BackColor = Color.Ivory
                     TBox.ForeColor = Color.Black

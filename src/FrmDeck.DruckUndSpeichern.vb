@@ -287,17 +287,17 @@ Partial Public Class FrmDeck
             ' The connection is closed in both the success and the error path. The grid is updated
             ' only after the database write succeeded.
             con.Close()
-            DgvFormulare.Item(2, DgvFormulare.CurrentRow.Index).Value = CStr(aktHöhe)
-            DgvFormulare.Item(3, DgvFormulare.CurrentRow.Index).Value = CStr(aktBreite)
+            DgvFormulare.Item(2, DgvFormulare.CurrentRow.Index).Value = aktHöhe
+            DgvFormulare.Item(3, DgvFormulare.CurrentRow.Index).Value = aktBreite
             DgvFormulare.Item(4, DgvFormulare.CurrentRow.Index).Value = aktAufklanz
-            DgvFormulare.Item(5, DgvFormulare.CurrentRow.Index).Value = CStr(aktinZei)
-            DgvFormulare.Item(6, DgvFormulare.CurrentRow.Index).Value = CStr(aktinSpa)
+            DgvFormulare.Item(5, DgvFormulare.CurrentRow.Index).Value = aktinZei
+            DgvFormulare.Item(6, DgvFormulare.CurrentRow.Index).Value = aktinSpa
             DgvFormulare.Item(7, DgvFormulare.CurrentRow.Index).Value = aktbackbild
-            DgvFormulare.Item(8, DgvFormulare.CurrentRow.Index).Value = CStr(aktHochkant)
-            DgvFormulare.Item(9, DgvFormulare.CurrentRow.Index).Value = CStr(aktRdoben)
-            DgvFormulare.Item(10, DgvFormulare.CurrentRow.Index).Value = CStr(aktRdlinks)
-            DgvFormulare.Item(11, DgvFormulare.CurrentRow.Index).Value = CStr(aktzwZeil)
-            DgvFormulare.Item(12, DgvFormulare.CurrentRow.Index).Value = CStr(aktzwSpalt)
+            DgvFormulare.Item(8, DgvFormulare.CurrentRow.Index).Value = aktHochkant
+            DgvFormulare.Item(9, DgvFormulare.CurrentRow.Index).Value = aktRdoben
+            DgvFormulare.Item(10, DgvFormulare.CurrentRow.Index).Value = aktRdlinks
+            DgvFormulare.Item(11, DgvFormulare.CurrentRow.Index).Value = aktzwZeil
+            DgvFormulare.Item(12, DgvFormulare.CurrentRow.Index).Value = aktzwSpalt
             DgvFormulare.Item(15, DgvFormulare.CurrentRow.Index).Value = aktbackColor
         Catch ex As Exception
             MessageBox.Show(ex.Message + Environment.NewLine + "Eintragung in 'sysetik' fehlgeschlagen!")
@@ -343,7 +343,7 @@ Partial Public Class FrmDeck
             cmd.CommandText = "update sysetik set papiergröße = '" & Replace(aktPapiergröße, "'", "''") & "', ltztdrucker = '" & Replace(aktDrucker, "'", "''") & "', druckqualität = '" & Replace(aktDruckqualität, "'", "''") & "',  hoch = '" & aktHochkant & "',  lire = '" & aktLiReBü & "' where etik = '" & aktAufkl & "'"
             cmd.ExecuteNonQuery()
             con.Close()
-            DgvFormulare.Item(8, DgvFormulare.CurrentRow.Index).Value = CStr(aktHochkant)
+            DgvFormulare.Item(8, DgvFormulare.CurrentRow.Index).Value = aktHochkant
             DgvFormulare.Item(13, DgvFormulare.CurrentRow.Index).Value = aktPapiergröße
             DgvFormulare.Item(14, DgvFormulare.CurrentRow.Index).Value = aktDrucker
             DgvFormulare.Item(16, DgvFormulare.CurrentRow.Index).Value = aktDruckqualität

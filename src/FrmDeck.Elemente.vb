@@ -54,9 +54,9 @@ Partial Public Class FrmDeck
             .Parent = pbBack
             .Parent.Controls.Add(PBAbsLogo)
             .Name = "Absenderlogo"
-            ' 0.264583 mm is one pixel at 96 DPI, so 7 mm / 0.264583 = 26.457 px. This matches the
-            ' stored oben and links of '7'.
-            .Location = New Point(CInt(26.45669291338576 * Zoom), CInt(26.45669291338576 * Zoom))
+            ' 0.264583 mm is one pixel at 96 DPI, so 7 mm are 26.457 px. This matches the stored oben
+            ' and links of '7'.
+            .Location = New Point(CInt(7 / 0.264583333333334 * Zoom), CInt(7 / 0.264583333333334 * Zoom))
             .SizeMode = PictureBoxSizeMode.Normal
             ' The size in mm becomes pixels at the current zoom. For example, 20 mm / 0.264583 *
             ' 1.5 = 113 px.
@@ -109,10 +109,10 @@ Partial Public Class FrmDeck
             .Parent = pbBack
             .Parent.Controls.Add(Linie)
             .Name = "Linie|"
-            ' 3.7795 px is 1 mm and 188.976 px is 50 mm at 96 DPI, scaled by Zoom to match the
+            ' 1 mm and 50 mm in pixels at 96 DPI, scaled by Zoom to match the
             ' stored breite '1' and höhe '50'.
-            .Width = 3.7795275590551087 * Zoom
-            .Height = 188.97637795275543 * Zoom
+            .Width = 1 / 0.264583333333334 * Zoom
+            .Height = 50 / 0.264583333333334 * Zoom
             ' Placed where it is stored: the insert above writes pbBack.Left and pbBack.Top into
             ' the millimetre columns links and oben.
             .Location = New Point(CInt(pbBack.Left / 0.264583333333334 * Zoom), CInt(pbBack.Top / 0.264583333333334 * Zoom))
@@ -161,8 +161,8 @@ Partial Public Class FrmDeck
             .Parent = pbBack
             .Parent.Controls.Add(Linie)
             .Name = "Linie--"
-            .Width = 188.97637795275543 * Zoom
-            .Height = 3.7795275590551087 * Zoom
+            .Width = 50 / 0.264583333333334 * Zoom
+            .Height = 1 / 0.264583333333334 * Zoom
             .Location = New Point(CInt(pbBack.Left / 0.264583333333334 * Zoom), CInt(pbBack.Top / 0.264583333333334 * Zoom))
             .BackColor = Color.Black
             .Visible = True
@@ -215,18 +215,18 @@ Partial Public Class FrmDeck
         If aktBreite > 50 And aktHöhe > 50 Then
             Top = pbBack.Top + 20
             Left = pbBack.Left + 20
-            Width = 188.97637795275543 * Zoom
-            ' Despite its name, Höhe is written to the breite column. 50 mm matches the 188.98 px
-            ' width, and the stored height is always '6' (6 mm = 22.68 px).
+            Width = 50 / 0.264583333333334 * Zoom
+            ' Despite its name, Höhe is written to the breite column. 50 mm matches the width
+            ' above, and the stored height is always '6', as the 6 mm of TBHöhe.
             Höhe = 50
-            TBHöhe = 22.67716535433065 * Zoom
+            TBHöhe = 6 / 0.264583333333334 * Zoom
             Font = New Font("Arial", CInt(11 * Zoom), FontStyle.Regular)
         Else
             Top = pbBack.Top
             Left = pbBack.Left
             Width = aktBreite / 0.264583333333334 * Zoom
             Höhe = aktBreite
-            TBHöhe = 22.67716535433065 * Zoom
+            TBHöhe = 6 / 0.264583333333334 * Zoom
             Font = New Font("Arial", CInt(8 * Zoom), FontStyle.Regular)
         End If
         con.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & aktDB
@@ -337,10 +337,10 @@ Partial Public Class FrmDeck
         Dim Top As Integer, Left As Integer, Width As Integer, Höhe As String, TBHöhe As Integer, Font As Font
         Top = pbBack.Top
         Left = pbBack.Left
-        ' 151.18 px is 40 mm at 96 DPI, matching Höhe = 40, which is written to breite.
-        Width = 151.18110236220434 * Zoom
+        ' 40 mm wide, matching Höhe = 40, which is written to breite.
+        Width = 40 / 0.264583333333334 * Zoom
         Höhe = 40
-        TBHöhe = 22.67716535433065 * Zoom
+        TBHöhe = 6 / 0.264583333333334 * Zoom
         Font = New Font("Arial", CInt(8 * Zoom), FontStyle.Regular)
 
         con.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & aktDB
@@ -417,7 +417,7 @@ Partial Public Class FrmDeck
                     AddHandler TBox.MouseUp, AddressOf CArray_MouseUp
                 End With
                 ' Each line moves down 8 mm (30.236 px) at the current zoom.
-                Top += CInt(30.23622047244087 * Zoom)
+                Top += CInt(8 / 0.264583333333334 * Zoom)
             Catch ex As Exception
                 ' As in the recipient block, rows saved before the failure remain and AbsVorh
                 ' stays unset.

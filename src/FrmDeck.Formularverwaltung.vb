@@ -424,17 +424,17 @@ Partial Public Class FrmDeck
                 ' OLE DB binds ? parameters by position, not by name, so the Add calls must follow
                 ' the order of the column list.
                 insertCmd.Parameters.AddWithValue("etik", NeuAufkl)
-                insertCmd.Parameters.AddWithValue("höhe", CStr(aktHöhe))
-                insertCmd.Parameters.AddWithValue("breite", CStr(aktBreite))
-                insertCmd.Parameters.AddWithValue("aufklanz", CStr(aktAufklanz))
-                insertCmd.Parameters.AddWithValue("inzei", CStr(aktinZei))
-                insertCmd.Parameters.AddWithValue("inspa", CStr(aktinSpa))
+                insertCmd.Parameters.AddWithValue("höhe", aktHöhe)
+                insertCmd.Parameters.AddWithValue("breite", aktBreite)
+                insertCmd.Parameters.AddWithValue("aufklanz", aktAufklanz)
+                insertCmd.Parameters.AddWithValue("inzei", aktinZei)
+                insertCmd.Parameters.AddWithValue("inspa", aktinSpa)
                 insertCmd.Parameters.AddWithValue("bild", aktbackbild)
-                insertCmd.Parameters.AddWithValue("hoch", CStr(aktHochkant))
-                insertCmd.Parameters.AddWithValue("rdoben", CStr(aktRdoben))
-                insertCmd.Parameters.AddWithValue("rdlinks", CStr(aktRdlinks))
-                insertCmd.Parameters.AddWithValue("zwspalt", CStr(aktzwSpalt))
-                insertCmd.Parameters.AddWithValue("zwzeil", CStr(aktzwZeil))
+                insertCmd.Parameters.AddWithValue("hoch", aktHochkant)
+                insertCmd.Parameters.AddWithValue("rdoben", aktRdoben)
+                insertCmd.Parameters.AddWithValue("rdlinks", aktRdlinks)
+                insertCmd.Parameters.AddWithValue("zwspalt", aktzwSpalt)
+                insertCmd.Parameters.AddWithValue("zwzeil", aktzwZeil)
                 insertCmd.Parameters.AddWithValue("papiergröße", aktPapiergröße)
                 insertCmd.Parameters.AddWithValue("ltztdrucker", aktDrucker)
                 insertCmd.Parameters.AddWithValue("backcolor", aktbackColor)
@@ -452,8 +452,8 @@ Partial Public Class FrmDeck
         con.Close()
 
         'neuen Formlareintrag in Dataview ergänzen
-        DgvFormulare.Rows.Add("", NeuAufkl, CStr(aktHöhe), CStr(aktBreite), CStr(aktAufklanz), CStr(aktinZei), CStr(aktinSpa), aktbackbild, CStr(aktHochkant),
-                              CStr(aktRdoben), CStr(aktRdlinks), CStr(aktzwZeil), CStr(aktzwSpalt), aktPapiergröße, aktDrucker, aktbackColor, aktDruckqualität,
+        DgvFormulare.Rows.Add("", NeuAufkl, aktHöhe, aktBreite, aktAufklanz, aktinZei, aktinSpa, aktbackbild, aktHochkant,
+                              aktRdoben, aktRdlinks, aktzwZeil, aktzwSpalt, aktPapiergröße, aktDrucker, aktbackColor, aktDruckqualität,
                               aktZoom, aktLiReBü)
         ' The row just added has an empty Auto because the value assigned by the database is not
         ' read back. Re-sorting by etik keeps the grid in the same order the load query uses.

@@ -144,7 +144,7 @@ Public Class FrmQuelle
             xlWorkSheet = xlWorkBook.Sheets(Tabelle)
 
             FrmProgress.lblTitel.Text = "Excel - Datenbank einlesen"
-            FrmProgress.lblMeldung.Text = "Zeilen- und Spaltenzahl ermitteln ..." & Chr(13) & Chr(10) & "Bitte einen Moment Geduld."
+            FrmProgress.lblMeldung.Text = "Zeilen- und Spaltenzahl ermitteln ..." & vbCrLf & "Bitte einen Moment Geduld."
             FrmProgress.ProgressBar1.Minimum = 0
             FrmProgress.ProgressBar1.Maximum = 500
             FrmProgress.ProgressBar1.Value = 0
@@ -169,7 +169,7 @@ Public Class FrmQuelle
                     Else
                         ' It is set to R - 1 because the CC += 1 below moves the scan on to R.
                         CC = R - 1
-                        FrmProgress.lblMeldung.Text = "Zeilenzahl ermitteln ..." & Chr(13) & Chr(10) & "Bitte einen Moment Geduld (Zeile " & CC & ")."
+                        FrmProgress.lblMeldung.Text = "Zeilenzahl ermitteln ..." & vbCrLf & "Bitte einen Moment Geduld (Zeile " & CC & ")."
                         FrmProgress.lblMeldung.Refresh()
                     End If
                 End If
@@ -187,7 +187,7 @@ Public Class FrmQuelle
                     If Not xlWorkSheet.Cells(i, CC).Value Is Nothing Then
                         If CC > letzteSpalte Then
                             letzteSpalte = CC
-                            FrmProgress.lblMeldung.Text = "Spaltenzahl ermitteln ..." & Chr(13) & Chr(10) & "Bitte einen Moment Geduld (Spalte " & CC & ")."
+                            FrmProgress.lblMeldung.Text = "Spaltenzahl ermitteln ..." & vbCrLf & "Bitte einen Moment Geduld (Spalte " & CC & ")."
                             FrmProgress.lblMeldung.Refresh()
                         End If
                     End If
