@@ -66,29 +66,11 @@ Partial Public Class FrmDeck
     Friend WithEvents Column4 As DataGridViewTextBoxColumn
     Friend WithEvents CMDFormularspeichern As Button
 
-    ''' <summary>
-    ''' Each of these flags starts as False when the form is created, so any test made before the
-    ''' first assignment sees False.
-    ''' </summary>
     Private fiXiert, DragMe As Boolean
     Private ExePfad As String
-    ''' <summary>
-    ''' A ReadOnly field can be assigned only in its declaration or in a constructor of this class,
-    ''' and an assignment anywhere else fails to compile. If no constructor sets it, it keeps False
-    ''' for the whole life of the form.
-    ''' </summary>
     Private ReadOnly AnzÄnd As Boolean
     Private hBild As String
-    ''' <summary>
-    ''' This is the only Public field in the list, so code outside the form can read and change it
-    ''' at any moment, not just the form's own handlers.
-    ''' </summary>
     Public einlesen As Boolean
-    ''' <summary>
-    ''' Rectangle is a structure, so this field starts as an all-zero rectangle and never holds
-    ''' Nothing. Handing it to a method or storing it elsewhere copies the value, and changes made
-    ''' to that copy do not reach this field.
-    ''' </summary>
     Private rect As Rectangle
     Private DGVZelle As DataGridViewCell
     Private DGVHeaderZelle As DataGridViewHeaderCell
@@ -104,18 +86,7 @@ Partial Public Class FrmDeck
     Private TextSender As Object
     Private Etikett_laden As Boolean
     Private Druckauswahl As String 'Welche Etiketten werden zum Druck gesendet
-    ''' <summary>
-    ''' The field is declared without New, so it holds Nothing until some code assigns a dictionary
-    ''' to it. Any use before that assignment throws a NullReferenceException. Because keys in a
-    ''' Dictionary are unique, adding a second entry with the same page number throws. Assigning
-    ''' through the indexer replaces the earlier entry instead.
-    ''' </summary>
     Private pages As Dictionary(Of Integer, PageDetails) 'Etiketten auf den Seiten, welches Etikett auf Seite vorhanden
-    ''' <summary>
-    ''' Like AnzÄnd, c and r are ReadOnly, so only their declaration or a constructor can give them
-    ''' a value. If no constructor sets them, every method reads 0 for them, and any division by
-    ''' either one then fails.
-    ''' </summary>
     Private ReadOnly c As Integer 'Spalten auf dem Blatt
     Private ReadOnly r As Integer 'Zeilen auf dem Blatt
     Private maxWidth As Integer 'nutzbare Breite auf dem Blatt
