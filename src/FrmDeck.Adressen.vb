@@ -36,7 +36,7 @@ Partial Public Class FrmDeck
                     .Parent = GBButtons
                     .Parent.Controls.Add(BtnArray(i))
                     .TabIndex = i
-                    .Size() = New System.Drawing.Size(CInt(UPDBreite.Value), CInt(updHöhe.Value))
+                    .Size = New System.Drawing.Size(CInt(UPDBreite.Value), CInt(updHöhe.Value))
                     .Location = New System.Drawing.Point(X, Y)
                     .Visible = True
                     AddHandler .Click, AddressOf BtnArray_Click

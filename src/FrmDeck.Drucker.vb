@@ -49,7 +49,7 @@ Partial Public Class FrmDeck
         CBDruckqualität.Items.Clear()
         RTBDruInf.Clear()
 
-        con.ConnectionString() = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & aktDB
+        con.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & aktDB
 
         cmd.Connection = con
         con.Open()
@@ -69,7 +69,7 @@ Partial Public Class FrmDeck
             Loop
             reader.Close()
         Catch ex As Exception
-            MessageBox.Show(ex.Message() & System.Environment.NewLine & "Druckinfos einlesen fehlgeschlagen!")
+            MessageBox.Show(ex.Message & System.Environment.NewLine & "Druckinfos einlesen fehlgeschlagen!")
         End Try
         ' This runs after a caught exception too, so a failed read still closes the connection.
         con.Close()
